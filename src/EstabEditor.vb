@@ -401,7 +401,7 @@ Public Class Preferences
         Public Size As System.Drawing.Size
     End Class
 
-    Public RecentFiles As System.Collections.ArrayList
+    Public RecentFiles As System.Collections.ArrayList = New System.Collections.ArrayList()
     ''' <summary>
     ''' These initial values are defaults. Deserialisation keeps them for elements absent from the
     ''' file.
@@ -409,15 +409,15 @@ Public Class Preferences
     Public NavigatorWidth As Integer = 161
     Public CommandOutputHeight As Integer = 80
     Public MainWindowState As System.Windows.Forms.FormWindowState
-    Public MainWindowSize As System.Drawing.Size
+    Public MainWindowSize As System.Drawing.Size = New System.Drawing.Size(-1, -1)
     Public SortForces As Boolean
     Public SortWeapons As Boolean
     Public SortAmmo As Boolean
     Public SortVehicles As Boolean
-    Public MDIWindowSizes As System.Collections.ArrayList
+    Public MDIWindowSizes As System.Collections.ArrayList = New System.Collections.ArrayList()
     Public MDIWindowState As System.Windows.Forms.FormWindowState
     Public DebugMode As Boolean
-    Public WarnAboutSaveBeforeCompile As Boolean
+    Public WarnAboutSaveBeforeCompile As Boolean = True
     ''' <summary>
     ''' XmlSerializer must be told about SavedWindowSize, because it only appears inside the untyped
     ''' MDIWindowSizes ArrayList. Without it, serialising that list fails.

@@ -112,7 +112,7 @@ Public Class EstabImageSelector
             ' 42 gives "C:\Data\Base_Images\Estab_Image_00042.bmp". IDs above 99999 use six
             ' digits.
             strImagesFolder = strImagesFolder.Substring(0, Len(strImagesFolder) - 4) & "_Images"
-            strImageFilename = strImagesFolder & "\Estab_Image_" & Format(nSelectedImageID, "00000") & ".bmp"
+            strImageFilename = System.IO.Path.Combine(strImagesFolder, "Estab_Image_" & Format(nSelectedImageID, "00000") & ".bmp")
 
             Try
                 bmpImage = New Bitmap(strImageFilename)

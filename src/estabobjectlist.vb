@@ -99,7 +99,7 @@ Public Class EstabObjectList
 
         Dim eli As EstabEquipmentItem
         Dim xmlEstab As System.Xml.XmlElement
-        Dim xmlEstabList As System.Xml.XmlNodeList
+        Dim xmlEstabList As ICollection
 
         ' An empty node list yields an empty collection, not Nothing.
         out_EquipmentCollection = New Collection

@@ -418,7 +418,7 @@ Public Class frmMain
 
 	Private Sub mnuCompileEstab_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCompileEstab.Click
 		Try
-			If EstabEditor.Preferences.Instance().WarnAboutSaveBeforeCompile() = True Then
+			If EstabEditor.Preferences.Instance().WarnAboutSaveBeforeCompile = True Then
 				Dim dlgConfirm As New CompileSaveWarning
 
 				If (dlgConfirm.ShowDialog(Me) = DialogResult.No) Then
