@@ -1,0 +1,67 @@
+Public Class MainWindowTests
+
+    Private Shared Function MenuNamed(ByVal in_mnuParent As Menu, ByVal in_strText As String) As MenuItem
+        Return in_mnuParent.MenuItems.Cast(Of MenuItem)().First(Function(m) m.Text = in_strText)
+    End Function
+
+    <Fact>
+    Public Sub MainWindowStartsOnFirstRun()
+        ResetPreferences(True)
+
+        Using frm As New frmMain()
+            frm.Show()
+            Application.DoEvents()
+
+            Dim mnuFile As MenuItem = MenuNamed(frm.Menu, "File")
+            Assert.True(MenuNamed(frm.Menu, "Window").Visible)
+            Dim mnuRecent As MenuItem = MenuNamed(mnuFile, "Recent Files")
+            Assert.Equal(1, mnuRecent.MenuItems.Count)
+            Assert.Equal("(no entries)", mnuRecent.MenuItems(0).Text)
+            Assert.False(mnuRecent.MenuItems(0).Enabled)
+
+            Dim tabs As TabControl = FindControl(Of TabControl)(frm, "tabNavigator")
+            Assert.Equal(New String() {"Forces", "Weapons", "Ammo", "Vehicles", "Formations"}, _
+                         tabs.TabPages.Cast(Of TabPage)().Select(Function(p) p.Text).ToArray())
+
+            ' The first run records the window's own size, not an empty one.
+            Assert.Equal(frm.Size, Preferences.Instance().MainWindowSize)
+            Assert.True(frm.Width > 0)
+            Assert.True(Preferences.Instance().WarnAboutSaveBeforeCompile)
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RecentFileSavedAndLoadedComesBackFirst()
+        ResetPreferences(True)
+        Preferences.Instance().AddRecentFile("first.xml")
+        Preferences.Instance().AddRecentFile("second.xml")
+        Preferences.Instance().AddRecentFile("first.xml")
+        Preferences.Instance().Save()
+
+        ResetPreferences(False)
+        Assert.Equal(New Object() {"first.xml", "second.xml"}, Preferences.Instance().RecentFiles.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub WindowSizeIsKeptPerTypeAndMaximisedWins()
+        ResetPreferences(True)
+        Using frmSaved As New Form(), frmOther As New Form(), frmRestored As New Form()
+            frmSaved.Size = New Size(300, 200)
+            Preferences.Instance().SaveWindowSize(GetType(EstabAmmoEditor), frmSaved)
+            frmOther.Size = New Size(500, 400)
+            Preferences.Instance().SaveWindowSize(GetType(EstabSideEditor), frmOther)
+
+            Preferences.Instance().GetWindowSize(GetType(EstabAmmoEditor), frmRestored)
+            Assert.Equal(New Size(300, 200), frmRestored.Size)
+
+            frmSaved.WindowState = FormWindowState.Maximized
+            Preferences.Instance().SaveWindowSize(GetType(EstabAmmoEditor), frmSaved)
+            Using frmMaximised As New Form()
+                Preferences.Instance().GetWindowSize(GetType(EstabSideEditor), frmMaximised)
+                Assert.Equal(FormWindowState.Maximized, frmMaximised.WindowState)
+            End Using
+        End Using
+    End Sub
+
+End Class
