@@ -107,6 +107,8 @@ Public Module EstabSearchTypes
         Public Sub OnDestroyed() Implements IEstabSearchProvider.OnDestroyed
             ' Do any cleanup we must do upon destruction.
             m_docEstabDocument.DeregisterSearch(Me)
+            ' Clearing the WithEvents field stops the document's events reaching a closed search.
+            m_docEstabDocument = Nothing
         End Sub
 
         ' Activates the search result pane.
@@ -121,6 +123,8 @@ Public Module EstabSearchTypes
         Public Sub DoSearch() Implements IEstabSearchProvider.DoSearch
             ' Add ourselves as a search provider.
             m_docEstabDocument.RegisterSearch(Me)
+            ' A search run again starts from no results, as its host does.
+            m_colSearchResults.Clear()
 
 
             ' Search for each element type we are instructed to.

@@ -513,6 +513,7 @@ Public Class frmMain
 		objExistingSearch = m_docEstab.GetExistingSearch(in_objSearch)
 		If objExistingSearch IsNot Nothing Then
 			objExistingSearch.Activate()
+			in_objSearch.OnDestroyed()
 		Else
 			Dim frmSearch As EstabSearchWindow
 

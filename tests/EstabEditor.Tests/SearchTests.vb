@@ -1,0 +1,90 @@
+Public Class SearchTests
+
+    <Fact>
+    Public Sub TextSearchMatchesNameOrDescriptionIgnoringCase()
+        Dim doc As EstabDocument = OpenTestDocument()
+        Dim host As New TestSearchHost()
+        Dim search As New EstabSearch.EstabsContainingText(doc)
+        search.Init(host)
+
+        search.SearchText = "ALLIES"
+        Assert.Equal(New String() {"side|Allies"}, host.Values().ToArray())
+        search.SearchText = "brit"
+        Assert.Equal(New String() {"nation|Britain"}, host.Values().ToArray())
+        search.SearchText = "Land"
+        Assert.Equal(New String() {"service|Army"}, host.Values().ToArray())
+        search.SearchText = "carrier"
+        Assert.Equal(New String() {"vehicle|Carrier"}, host.Values().ToArray())
+        search.SearchText = "rifle"
+        search.SearchText = "rIFLE"
+        Assert.Equal(New String() {"force|Rifle Company", "weapon|Rifle", "ammo|Ball"}, host.Values().ToArray())
+        Assert.Equal("Estabs containing 'rIFLE'", search.Title)
+
+        ' A rename that stops matching removes the row; one that starts matching adds it.
+        Dim xmlForce As XmlElement = CType(doc.FindObjectByObjectID(4).CloneNode(True), XmlElement)
+        xmlForce.SelectSingleNode("name").InnerText = "Foot Company"
+        doc.UpdateEstabObject(xmlForce)
+        Assert.Equal(New String() {"weapon|Rifle", "ammo|Ball"}, host.Values().ToArray())
+        Dim xmlMortar As XmlElement = CType(doc.FindObjectByObjectID(10).CloneNode(True), XmlElement)
+        xmlMortar.SelectSingleNode("name").InnerText = "Rifle grenade"
+        doc.UpdateEstabObject(xmlMortar)
+        Assert.Equal(New String() {"weapon|Rifle", "ammo|Ball", "weapon|Rifle grenade"}, host.Values().ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub EquipmentSearchListsUsersWithQuantitiesAndClosesWithTheWeapon()
+        Dim doc As EstabDocument = OpenTestDocument()
+        Dim host As New TestSearchHost()
+        Dim search As New EstabSearch.EstabsUsingEquipment(doc, 9)
+        search.Init(host)
+        search.DoSearch()
+
+        Assert.Equal(New String() {"force|Rifle Company|100", "force|Airfield Guard|20", "vehicle|Carrier|2"}, host.Values().ToArray())
+        Assert.Equal("Estabs equipped with Rifle", search.Title)
+
+        doc.DeleteObject(10)
+        Assert.False(host.Closed)
+        doc.DeleteObject(9)
+        Assert.True(host.Closed)
+    End Sub
+
+    <Fact>
+    Public Sub AmmoSearchListsWeaponsWithTheirLoadAndClosesWithTheAmmo()
+        Dim doc As EstabDocument = OpenTestDocument()
+        Dim host As New TestSearchHost()
+        Dim search As New EstabSearch.WeaponsUsingAmmo(doc, 11)
+        search.Init(host)
+        search.DoSearch()
+
+        Assert.Equal(New String() {"Rifle|50"}, host.Values().ToArray())
+
+        doc.DeleteObject(11)
+        Assert.True(host.Closed)
+    End Sub
+
+    ' The main window opens a search once per equipment: the same search again brings the open one
+    ' forward, and deleting the equipment closes it.
+    <Fact>
+    Public Sub SameSearchReusesTheOpenWindow()
+        ResetPreferences(True)
+        Dim frm As New frmMain()
+        frm.Show()
+        frm.OpenRecentFile(TestFile)
+        Dim fldDocument As Reflection.FieldInfo = GetType(frmMain).GetField("m_docEstab", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim doc As EstabDocument = CType(fldDocument.GetValue(frm), EstabDocument)
+
+        frm.OpenSearchWindow(New EstabSearch.EstabsUsingEquipment(doc, 9))
+        frm.OpenSearchWindow(New EstabSearch.WeaponsUsingAmmo(doc, 11))
+        frm.OpenSearchWindow(New EstabSearch.EstabsUsingEquipment(doc, 9))
+        frm.OpenSearchWindow(New EstabSearch.WeaponsUsingAmmo(doc, 11))
+        Assert.Equal(New String() {"Estabs equipped with Rifle", "Weapons using Ball"}, frm.MdiChildren.Select(Function(f) f.Text).ToArray())
+
+        doc.DeleteObject(9)
+        Assert.Equal(New String() {"Weapons using Ball"}, frm.MdiChildren.Select(Function(f) f.Text).ToArray())
+        Assert.Null(doc.FindOptionalObjectByObjectID(9))
+
+        fldDocument.SetValue(frm, Nothing)
+        frm.Close()
+    End Sub
+
+End Class
