@@ -1,0 +1,133 @@
+Public Class EditorTests
+
+    ' Every attribute and text value of an object, as "path=value", child objects left out.
+    Private Shared Function Values(ByVal in_xmlObject As XmlElement) As List(Of String)
+        Dim colValues As New List(Of String)
+        AddValues(in_xmlObject, in_xmlObject.Name, colValues)
+        colValues.Sort(StringComparer.Ordinal)
+        Return colValues
+    End Function
+
+    Private Shared Sub AddValues(ByVal in_xmlElement As XmlElement, ByVal in_strPath As String, ByVal io_colValues As List(Of String))
+        For Each xmlAttribute As XmlAttribute In in_xmlElement.Attributes
+            io_colValues.Add(in_strPath & "/@" & xmlAttribute.Name & "=" & xmlAttribute.Value)
+        Next
+        Dim colChildren As List(Of XmlElement) = in_xmlElement.ChildNodes.OfType(Of XmlElement)().Where(Function(x) x.Name <> "nation" AndAlso x.Name <> "service" AndAlso x.Name <> "force").ToList()
+        If colChildren.Count = 0 Then io_colValues.Add(in_strPath & "=" & in_xmlElement.InnerText)
+        For Each xmlChild As XmlElement In colChildren
+            Dim nIndex As Integer = colChildren.Where(Function(x) x.Name = xmlChild.Name).ToList().IndexOf(xmlChild) + 1
+            AddValues(xmlChild, in_strPath & "/" & xmlChild.Name & "[" & nIndex & "]", io_colValues)
+        Next
+    End Sub
+
+    Private Shared Function Populated(ByVal in_docEstab As EstabDocument, ByVal in_nObjectID As Integer) As IEstabObjectEditor
+        Dim xmlObject As XmlElement = in_docEstab.FindObjectByObjectID(in_nObjectID)
+        Dim editor As IEstabObjectEditor
+        Select Case xmlObject.Name
+            Case "side" : editor = New EstabSideEditor()
+            Case "nation" : editor = New EstabNationEditor()
+            Case "service" : editor = New EstabServiceEditor()
+            Case "force" : editor = New EstabForceEditor()
+            Case "vehicle" : editor = New EstabVehicleEditor()
+            Case "weapon" : editor = New EstabWeaponEditor()
+            Case Else : editor = New EstabFormationEffectsEditor()
+        End Select
+        editor.PopulateEditor(in_docEstab, xmlObject)
+        Return editor
+    End Function
+
+    ' A force's description has no field in its editor; the document keeps it.
+    <Theory>
+    <InlineData(1)>
+    <InlineData(2)>
+    <InlineData(3)>
+    <InlineData(5)>
+    <InlineData(13)>
+    <InlineData(9)>
+    <InlineData(14)>
+    Public Sub EditorGivesBackTheObjectsValues(ByVal in_nObjectID As Integer)
+        Dim doc As EstabDocument = OpenTestDocument()
+        Dim editor As IEstabObjectEditor = Populated(doc, in_nObjectID)
+
+        Dim colExpected As List(Of String) = Values(doc.FindObjectByObjectID(in_nObjectID))
+        colExpected.RemoveAll(Function(s) s.StartsWith("force/description"))
+        Assert.Equal(colExpected, Values(editor.GetEstabXML()))
+        Assert.Equal(in_nObjectID, editor.GetViewedObjectID())
+    End Sub
+
+    <Fact>
+    Public Sub EditsMadeInTheControlsComeBackInTheXml()
+        Dim doc As EstabDocument = OpenTestDocument()
+
+        Dim ctlSide As Control = CType(Populated(doc, 1), Control)
+        FindControl(Of TextBox)(ctlSide, "txtBasicsConsumptionRate").Text = "400"
+        Assert.Equal("400", Text(CType(ctlSide, IEstabObjectEditor).GetEstabXML(), "basics-consumption-rate"))
+
+        Dim ctlNation As Control = CType(Populated(doc, 2), Control)
+        FindControl(Of TextBox)(ctlNation, "txtNationality").Text = "English"
+        Assert.Equal("English", Text(CType(ctlNation, IEstabObjectEditor).GetEstabXML(), "nationality"))
+
+        Dim ctlService As Control = CType(Populated(doc, 3), Control)
+        FindControl(Of ListBox)(ctlService, "lbRanks").SelectedIndex = 1
+        FindControl(Of TextBox)(ctlService, "txtRankFullName").Text = "Serjeant"
+        Assert.Equal("Serjeant", CType(CType(ctlService, IEstabObjectEditor).GetEstabXML().SelectSingleNode("rank-list/rank[2]"), XmlElement).GetAttribute("full-name"))
+
+        ' A headquarters force made a line force loses its HQ flag.
+        Dim ctlForce As Control = CType(Populated(doc, 5), Control)
+        FindControl(Of ComboBox)(ctlForce, "cbCombatClass").SelectedIndex = 0
+        FindControl(Of ComboBox)(ctlForce, "cbCommanderRank").SelectedIndex = 2
+        Dim xmlForce As XmlElement = CType(ctlForce, IEstabObjectEditor).GetEstabXML()
+        Assert.Equal("line", Text(xmlForce, "combat-class"))
+        Assert.Equal("no", Text(xmlForce, "icon/is-hq"))
+        Assert.Equal("2", Text(xmlForce, "commander-rank"))
+
+        Dim ctlVehicle As Control = CType(Populated(doc, 13), Control)
+        FindControl(Of CheckBox)(ctlVehicle, "chkHasTurret").Checked = True
+        Assert.Equal("yes", Text(CType(ctlVehicle, IEstabObjectEditor).GetEstabXML(), "has-turret"))
+
+        ' Unticking a fire type drops its performance.
+        Dim ctlWeapon As Control = CType(Populated(doc, 9), Control)
+        FindControl(Of CheckedListBox)(ctlWeapon, "lbFireType").SetItemChecked(4, False)
+        FindControl(Of TextBox)(ctlWeapon, "txtCalibre").Text = "8"
+        Dim xmlWeapon As XmlElement = CType(ctlWeapon, IEstabObjectEditor).GetEstabXML()
+        Assert.Equal(New String() {"aper"}, xmlWeapon.SelectNodes("performance-list/performance/@fire-type").Cast(Of XmlNode)().Select(Function(n) n.Value).ToArray())
+        Assert.Equal("8", Text(xmlWeapon, "calibre"))
+
+        Dim ctlFormation As Control = CType(Populated(doc, 15), Control)
+        FindControl(Of ComboBox)(ctlFormation, "cbSecurityLeft").SelectedIndex = 0
+        Assert.Equal("max", Text(CType(ctlFormation, IEstabObjectEditor).GetEstabXML(), "security/left"))
+    End Sub
+
+    <Fact>
+    Public Sub AssignedEquipmentWritesOnlyTheAskedTypeAboveZero()
+        Dim doc As EstabDocument = OpenTestDocument()
+        Dim xmlDoc As New XmlDocument()
+        xmlDoc.LoadXml("<equipment-list><equipment equipment-object-id=""9"" qty=""100"" /><equipment equipment-object-id=""13"" qty=""3"" /><equipment equipment-object-id=""10"" qty=""0"" /></equipment-list>")
+
+        Using lstEquipment As New EstabAssignedEquipmentList()
+            lstEquipment.Document = doc
+            lstEquipment.Populate(xmlDoc.DocumentElement)
+            Assert.Equal(New String() {"vehicle|Carrier|3", "weapon|Rifle|100", "weapon|Mortar|0"}, _
+                         FindControl(Of ListView)(lstEquipment, "lvEquipment").Items.Cast(Of ListViewItem)().Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(s) s.Text))).ToArray())
+
+            Dim xmlArmaments As XmlElement = xmlDoc.CreateElement("armaments")
+            lstEquipment.AddEquipmentXML(xmlDoc, xmlArmaments, "weapon", "armament", "equipment-object-id", "equipment-name", "qty")
+            Assert.Equal("<armaments><armament equipment-object-id=""9"" equipment-name=""Rifle"" qty=""100"" /></armaments>", xmlArmaments.OuterXml)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ForceIconHasItsBackgroundColourInTheUpperPanel()
+        Dim doc As EstabDocument = OpenTestDocument()
+        Dim xmlIcon As XmlElement = CType(doc.FindObjectByObjectID(4).SelectSingleNode("icon"), XmlElement)
+
+        For Each symbolOption As EstabEditorFunctions.EstabForceIconSymbolOption In New EstabEditorFunctions.EstabForceIconSymbolOption() {EstabEditorFunctions.EstabForceIconSymbolOption.UsePictureSymbol, EstabEditorFunctions.EstabForceIconSymbolOption.UseMilitarySymbol}
+            Using bmpIcon As Bitmap = EstabEditorFunctions.CreateEstabForceIconImage(xmlIcon, symbolOption)
+                Assert.Equal(New Size(36, 33), bmpIcon.Size)
+                Assert.Equal(Color.FromArgb(0, 0, 160).ToArgb(), bmpIcon.GetPixel(30, 12).ToArgb())
+                Assert.Equal(Color.White.ToArgb(), bmpIcon.GetPixel(30, 28).ToArgb())
+            End Using
+        Next
+    End Sub
+
+End Class
