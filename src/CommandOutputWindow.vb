@@ -58,9 +58,12 @@ Public Class CommandOutputWindow
                 if lsLine is nothing then
                     exit while
                 else    
-                    m_TextBox.Text = m_TextBox.Text & lsLine & chr(13) & chr(10)
-                    m_TextBox.Select(m_TextBox.Text.Length, 0)
-                    m_TextBox.ScrollToCaret()
+                    ' The box belongs to the window's thread, so the line is added there.
+                    m_TextBox.BeginInvoke(new MethodInvoker(Sub()
+                        m_TextBox.Text = m_TextBox.Text & lsLine & chr(13) & chr(10)
+                        m_TextBox.Select(m_TextBox.Text.Length, 0)
+                        m_TextBox.ScrollToCaret()
+                    End Sub))
                 end if
             end while
         End Sub

@@ -138,9 +138,13 @@ Public Class EstabAssignedEquipmentList
 
         'Add all the existing equipment items
         For Each xmlEquipmentItem In xmlEquipmentItems
-            objEquipment = New EstabAssignedEquipmentItem
-            objEquipment.Init(m_docEstabDocument, xmlEquipmentItem)
-            InsertEquipmentItem(objEquipment)
+            ' A reference to an object deleted since is left out, as OnEstabDestroyed drops it from
+            ' an open list.
+            If m_docEstabDocument.FindOptionalObjectByObjectID(CInt(xmlEquipmentItem.SelectSingleNode("@ammo-object-id|@equipment-object-id").InnerText)) IsNot Nothing Then
+                objEquipment = New EstabAssignedEquipmentItem
+                objEquipment.Init(m_docEstabDocument, xmlEquipmentItem)
+                InsertEquipmentItem(objEquipment)
+            End If
         Next
 
         'Update our buttons

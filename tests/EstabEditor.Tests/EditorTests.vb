@@ -98,11 +98,12 @@ Public Class EditorTests
         Assert.Equal("max", Text(CType(ctlFormation, IEstabObjectEditor).GetEstabXML(), "security/left"))
     End Sub
 
+    ' A reference to a deleted object is left out, so the force or vehicle still opens.
     <Fact>
     Public Sub AssignedEquipmentWritesOnlyTheAskedTypeAboveZero()
         Dim doc As EstabDocument = OpenTestDocument()
         Dim xmlDoc As New XmlDocument()
-        xmlDoc.LoadXml("<equipment-list><equipment equipment-object-id=""9"" qty=""100"" /><equipment equipment-object-id=""13"" qty=""3"" /><equipment equipment-object-id=""10"" qty=""0"" /></equipment-list>")
+        xmlDoc.LoadXml("<equipment-list><equipment equipment-object-id=""9"" qty=""100"" /><equipment equipment-object-id=""13"" qty=""3"" /><equipment equipment-object-id=""10"" qty=""0"" /><equipment equipment-object-id=""99"" qty=""5"" /></equipment-list>")
 
         Using lstEquipment As New EstabAssignedEquipmentList()
             lstEquipment.Document = doc
