@@ -64,4 +64,32 @@ Public Class MainWindowTests
         End Using
     End Sub
 
+    ' The compile pane shows both output streams of the command it runs, added on the window's
+    ' own thread.
+    <Fact>
+    Public Sub CommandOutputShowsTheCommandsLinesOnTheWindowsThread()
+        ResetPreferences(True)
+        Using frm As New frmMain()
+            frm.Show()
+            Dim pane As New CommandOutputWindow(frm)
+            frm.Controls.Add(pane)
+            Dim txtOutput As TextBox = FindControl(Of TextBox)(pane, "txtCommandOutput")
+            Dim colThreads As New List(Of Integer)
+            AddHandler txtOutput.TextChanged, Sub() colThreads.Add(Threading.Thread.CurrentThread.ManagedThreadId)
+
+            pane.RunCommand("/bin/sh", "-c ""echo 'ERROR: object 4 (force): bad'; echo finished 1>&2""")
+            Dim dtEnd As Date = Date.Now.AddSeconds(20)
+            While Not (txtOutput.Text.Contains("bad" & vbCrLf) AndAlso txtOutput.Text.Contains("finished" & vbCrLf)) AndAlso Date.Now < dtEnd
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            End While
+
+            Assert.StartsWith("> /bin/sh -c", txtOutput.Text)
+            Assert.Contains("ERROR: object 4 (force): bad" & vbCrLf, txtOutput.Text)
+            Assert.Contains("finished" & vbCrLf, txtOutput.Text)
+            Assert.All(colThreads, Sub(n) Assert.Equal(Threading.Thread.CurrentThread.ManagedThreadId, n))
+            frm.Close()
+        End Using
+    End Sub
+
 End Class
