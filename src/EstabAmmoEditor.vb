@@ -1,6 +1,3 @@
-Option Strict On
-Imports System.Xml
-
 Public Class EstabAmmoEditor
     Inherits System.Windows.Forms.UserControl
     Implements IEstabObjectEditor
@@ -39,7 +36,7 @@ Public Class EstabAmmoEditor
     End Property
 
     Public Function GetEstabXML() As System.Xml.XmlElement Implements IEstabObjectEditor.GetEstabXML
-        Dim xmlDoc As New XmlDocument
+        Dim xmlDoc As New System.Xml.XmlDocument
 
         GetEstabXML = CreateXMLElement(xmlDoc, "ammo", _
         CreateXMLAttribute(xmlDoc, "id", m_nObjectID), _
