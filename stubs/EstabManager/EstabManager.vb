@@ -47,8 +47,6 @@ Module EstabManager
         For Each xmlObject As XmlElement In xmlObjects
             If Not Integer.TryParse(xmlObject.GetAttribute("id"), nID) Then
                 ReportError(xmlObject, "the id is not a whole number")
-            ElseIf colObjects.ContainsKey(nID.ToString()) Then
-                ReportError(xmlObject, "the id is used by another object")
             Else
                 colObjects(nID.ToString()) = xmlObject
             End If
