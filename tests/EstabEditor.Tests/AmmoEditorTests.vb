@@ -9,18 +9,18 @@ Public Class AmmoEditorTests
             Dim xmlAmmo As XmlElement = editor.GetEstabXML()
             Assert.Equal("ammo", xmlAmmo.Name)
             Assert.Equal("11", xmlAmmo.GetAttribute("id"))
-            Assert.Equal("Ball", Text(xmlAmmo, "name"))
-            Assert.Equal("Rifle cartridge", Text(xmlAmmo, "description"))
-            Assert.Equal("25", Text(xmlAmmo, "min-order-weight"))
-            Assert.Equal("1000", Text(xmlAmmo, "min-order-qty"))
+            Assert.Equal("Ball", GetXMLString(xmlAmmo, "name"))
+            Assert.Equal("Rifle cartridge", GetXMLString(xmlAmmo, "description"))
+            Assert.Equal("25", GetXMLString(xmlAmmo, "min-order-weight"))
+            Assert.Equal("1000", GetXMLString(xmlAmmo, "min-order-qty"))
             Assert.Equal("Ammo - Ball", editor.ContainerTitlebar)
 
             FindControl(Of TextBox)(editor, "txtName").Text = "Ball Mk VII"
             FindControl(Of TextBox)(editor, "txtMinOrderQty").Text = "2000"
             doc.UpdateEstabObject(editor.GetEstabXML())
 
-            Assert.Equal("Ball Mk VII", Text(doc.FindObjectByObjectID(11), "name"))
-            Assert.Equal("2000", Text(doc.FindObjectByObjectID(11), "min-order-qty"))
+            Assert.Equal("Ball Mk VII", GetXMLString(doc.FindObjectByObjectID(11), "name"))
+            Assert.Equal("2000", GetXMLString(doc.FindObjectByObjectID(11), "min-order-qty"))
         End Using
     End Sub
 

@@ -58,7 +58,7 @@ Public Class DocumentTests
         Dim docRead As New EstabDocument()
         docRead.Open(strFile)
         Assert.Equal(doc.XML, docRead.XML)
-        Assert.Equal("New ammo #1", Text(docRead.FindObjectByObjectID(1), "name"))
+        Assert.Equal("New ammo #1", GetXMLString(docRead.FindObjectByObjectID(1), "name"))
 
         docRead.Close()
         Assert.False(docRead.HasFilename)
@@ -107,8 +107,8 @@ Public Class DocumentTests
         ' The context menu's Duplicate: the copy, then a move to just after its source.
         Dim xmlCopy As XmlElement = doc.DuplicateObject(9)
         Assert.Equal("16", xmlCopy.GetAttribute("id"))
-        Assert.Equal("Copy of Rifle", Text(xmlCopy, "name"))
-        Assert.Equal(Text(doc.FindObjectByObjectID(9), "performance-list"), Text(xmlCopy, "performance-list"))
+        Assert.Equal("Copy of Rifle", GetXMLString(xmlCopy, "name"))
+        Assert.Equal(GetXMLString(doc.FindObjectByObjectID(9), "performance-list"), GetXMLString(xmlCopy, "performance-list"))
         doc.MoveObject(16, 9, Relationship.After)
 
         Assert.Equal(New String() {"9", "16", "10"}, Ids(doc.GetObjectsOfType("weapon")))
@@ -158,7 +158,7 @@ Public Class DocumentTests
 
         ' Captain (2), Sergeant (1) and Private (0) become 0, 2 and 1.
         Assert.Equal(New String() {"0", "2", "1"}, doc.FindObjectByObjectID(3).SelectNodes("force/commander-rank").Cast(Of XmlNode)().Select(Function(n) n.InnerText).ToArray())
-        Assert.Equal("1", Text(doc.FindObjectByObjectID(8), "commander-rank"))
+        Assert.Equal("1", GetXMLString(doc.FindObjectByObjectID(8), "commander-rank"))
     End Sub
 
     <Fact>
@@ -176,8 +176,8 @@ Public Class DocumentTests
         For Each nID As Integer In New Integer() {4, 5, 6}
             Dim xmlIcon As XmlElement = CType(doc.FindObjectByObjectID(nID).SelectSingleNode("icon"), XmlElement)
             Assert.Equal(Color.FromArgb(0, 99, 160), EstabXMLFunctions.GetEstabXMLColor(CType(xmlIcon.SelectSingleNode("background-color"), XmlElement)))
-            Assert.Equal("black", Text(xmlIcon, "symbol-color"))
-            Assert.Equal("infantry", Text(xmlIcon, "picture-symbol"))
+            Assert.Equal("black", GetXMLString(xmlIcon, "symbol-color"))
+            Assert.Equal("infantry", GetXMLString(xmlIcon, "picture-symbol"))
         Next
         Assert.Equal("0", CType(doc.FindObjectByObjectID(8).SelectSingleNode("icon/background-color"), XmlElement).GetAttribute("green"))
     End Sub

@@ -61,11 +61,11 @@ Public Class EditorTests
 
         Dim ctlSide As Control = CType(Populated(doc, 1), Control)
         FindControl(Of TextBox)(ctlSide, "txtBasicsConsumptionRate").Text = "400"
-        Assert.Equal("400", Text(CType(ctlSide, IEstabObjectEditor).GetEstabXML(), "basics-consumption-rate"))
+        Assert.Equal("400", GetXMLString(CType(ctlSide, IEstabObjectEditor).GetEstabXML(), "basics-consumption-rate"))
 
         Dim ctlNation As Control = CType(Populated(doc, 2), Control)
         FindControl(Of TextBox)(ctlNation, "txtNationality").Text = "English"
-        Assert.Equal("English", Text(CType(ctlNation, IEstabObjectEditor).GetEstabXML(), "nationality"))
+        Assert.Equal("English", GetXMLString(CType(ctlNation, IEstabObjectEditor).GetEstabXML(), "nationality"))
 
         Dim ctlService As Control = CType(Populated(doc, 3), Control)
         FindControl(Of ListBox)(ctlService, "lbRanks").SelectedIndex = 1
@@ -77,13 +77,13 @@ Public Class EditorTests
         FindControl(Of ComboBox)(ctlForce, "cbCombatClass").SelectedIndex = 0
         FindControl(Of ComboBox)(ctlForce, "cbCommanderRank").SelectedIndex = 2
         Dim xmlForce As XmlElement = CType(ctlForce, IEstabObjectEditor).GetEstabXML()
-        Assert.Equal("line", Text(xmlForce, "combat-class"))
-        Assert.Equal("no", Text(xmlForce, "icon/is-hq"))
-        Assert.Equal("2", Text(xmlForce, "commander-rank"))
+        Assert.Equal("line", GetXMLString(xmlForce, "combat-class"))
+        Assert.Equal("no", GetXMLString(xmlForce, "icon/is-hq"))
+        Assert.Equal("2", GetXMLString(xmlForce, "commander-rank"))
 
         Dim ctlVehicle As Control = CType(Populated(doc, 13), Control)
         FindControl(Of CheckBox)(ctlVehicle, "chkHasTurret").Checked = True
-        Assert.Equal("yes", Text(CType(ctlVehicle, IEstabObjectEditor).GetEstabXML(), "has-turret"))
+        Assert.Equal("yes", GetXMLString(CType(ctlVehicle, IEstabObjectEditor).GetEstabXML(), "has-turret"))
 
         ' Unticking a fire type drops its performance.
         Dim ctlWeapon As Control = CType(Populated(doc, 9), Control)
@@ -91,11 +91,11 @@ Public Class EditorTests
         FindControl(Of TextBox)(ctlWeapon, "txtCalibre").Text = "8"
         Dim xmlWeapon As XmlElement = CType(ctlWeapon, IEstabObjectEditor).GetEstabXML()
         Assert.Equal(New String() {"aper"}, xmlWeapon.SelectNodes("performance-list/performance/@fire-type").Cast(Of XmlNode)().Select(Function(n) n.Value).ToArray())
-        Assert.Equal("8", Text(xmlWeapon, "calibre"))
+        Assert.Equal("8", GetXMLString(xmlWeapon, "calibre"))
 
         Dim ctlFormation As Control = CType(Populated(doc, 15), Control)
         FindControl(Of ComboBox)(ctlFormation, "cbSecurityLeft").SelectedIndex = 0
-        Assert.Equal("max", Text(CType(ctlFormation, IEstabObjectEditor).GetEstabXML(), "security/left"))
+        Assert.Equal("max", GetXMLString(CType(ctlFormation, IEstabObjectEditor).GetEstabXML(), "security/left"))
     End Sub
 
     ' A reference to a deleted object is left out, so the force or vehicle still opens.

@@ -34,11 +34,11 @@ Public Class TemplateTests
             Assert.Equal(aTypes(i), aNew(i).Name)
             Assert.Same(aParents(i), aNew(i).ParentNode)
             Assert.Equal(CStr(i + 1), aNew(i).GetAttribute("id"))
-            Assert.Equal("New " & aTypes(i) & " #" & (i + 1), Text(aNew(i), "name"))
+            Assert.Equal("New " & aTypes(i) & " #" & (i + 1), GetXMLString(aNew(i), "name"))
             Assert.Same(aNew(i), doc.FindObjectByObjectID(i + 1))
 
             aEditors(i).PopulateEditor(doc, aNew(i))
-            Assert.Equal(Text(aNew(i), "name"), Text(aEditors(i).GetEstabXML(), "name"))
+            Assert.Equal(GetXMLString(aNew(i), "name"), GetXMLString(aEditors(i).GetEstabXML(), "name"))
         Next
 
         ' A new force takes its service's default icon colours.

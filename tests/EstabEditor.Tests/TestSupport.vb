@@ -25,10 +25,6 @@ Public Module TestSupport
         Return CType(in_ctlParent.Controls.Find(in_strName, True)(0), T)
     End Function
 
-    Public Function Text(ByVal in_xmlElement As XmlNode, ByVal in_strPath As String) As String
-        Return in_xmlElement.SelectSingleNode(in_strPath).InnerText
-    End Function
-
     ' Drops the loaded Preferences so the next Instance() reads the .prefs file again.
     Public Sub ResetPreferences(ByVal in_bDeleteFile As Boolean)
         GetType(Preferences).GetField("m_Instance", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, Nothing)
