@@ -17,6 +17,8 @@ Public Class EstabObjectEditorContainer
 
         'This call is required by the Windows Form Designer.
         InitializeComponent()
+        ' No scaling from AutoScaleBaseSize on load, which would scale the restored size once more.
+        Me.AutoScale = False
 
         ' save reference to the document
         m_docEstabDocument = in_docEstabDocument

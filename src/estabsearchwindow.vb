@@ -14,6 +14,8 @@ Partial Public Class EstabSearchWindow
 
         'This call is required by the Windows Form Designer.
         InitializeComponent()
+        ' No scaling from AutoScaleBaseSize on load, which would scale the restored size once more.
+        Me.AutoScale = False
 
         ' This runs before m_Search is set, so the Resize events raised while restoring the size
         ' are not saved back by the Resize handler.

@@ -43,24 +43,42 @@ Public Class MainWindowTests
         Assert.Equal(New Object() {"first.xml", "second.xml"}, Preferences.Instance().RecentFiles.ToArray())
     End Sub
 
+    ' An editor and a search window opened from the main window come back at the size they were
+    ' closed at, also after a restart; one that was maximised makes the next one open maximised.
     <Fact>
-    Public Sub WindowSizeIsKeptPerTypeAndMaximisedWins()
+    Public Sub EditorAndSearchWindowsReopenAtTheSizeTheyWereClosedAt()
         ResetPreferences(True)
-        Using frmSaved As New Form(), frmOther As New Form(), frmRestored As New Form()
-            frmSaved.Size = New Size(300, 200)
-            Preferences.Instance().SaveWindowSize(GetType(EstabAmmoEditor), frmSaved)
-            frmOther.Size = New Size(500, 400)
-            Preferences.Instance().SaveWindowSize(GetType(EstabSideEditor), frmOther)
+        Dim fldDocument As Reflection.FieldInfo = GetType(frmMain).GetField("m_docEstab", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        For nRun As Integer = 1 To 2
+            Dim frm As New frmMain()
+            frm.Show()
+            frm.OpenRecentFile(TestFile)
+            Dim doc As EstabDocument = CType(fldDocument.GetValue(frm), EstabDocument)
+            For nOpening As Integer = 1 To 2
+                frm.OpenEstabEditorWindow(9)
+                frm.OpenSearchWindow(New EstabSearch.EstabsUsingEquipment(doc, 9))
+                Application.DoEvents()
+                Dim frmEditor As Form = frm.MdiChildren.First(Function(f) TypeOf f Is EstabObjectEditorContainer)
+                Dim frmSearch As Form = frm.MdiChildren.First(Function(f) TypeOf f Is EstabSearchWindow)
+                If nRun = 1 AndAlso nOpening = 1 Then
+                    frmEditor.Size = New Size(700, 600)
+                    frmSearch.Size = New Size(650, 450)
+                End If
+                Assert.Equal(New Size(700, 600), frmEditor.Size)
+                Assert.Equal(New Size(650, 450), frmSearch.Size)
+                frmEditor.Close()
+                frmSearch.Close()
+            Next
+            fldDocument.SetValue(frm, Nothing)
+            frm.Close()
+            ResetPreferences(False)
+        Next
 
-            Preferences.Instance().GetWindowSize(GetType(EstabAmmoEditor), frmRestored)
-            Assert.Equal(New Size(300, 200), frmRestored.Size)
-
+        Using frmSaved As New Form(), frmMaximised As New Form()
             frmSaved.WindowState = FormWindowState.Maximized
             Preferences.Instance().SaveWindowSize(GetType(EstabAmmoEditor), frmSaved)
-            Using frmMaximised As New Form()
-                Preferences.Instance().GetWindowSize(GetType(EstabSideEditor), frmMaximised)
-                Assert.Equal(FormWindowState.Maximized, frmMaximised.WindowState)
-            End Using
+            Preferences.Instance().GetWindowSize(GetType(EstabSideEditor), frmMaximised)
+            Assert.Equal(FormWindowState.Maximized, frmMaximised.WindowState)
         End Using
     End Sub
 
