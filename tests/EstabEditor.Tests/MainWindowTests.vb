@@ -82,6 +82,36 @@ Public Class MainWindowTests
         End Using
     End Sub
 
+    ' Controls anchored to the right of an editor opened from the main window stay inside their
+    ' tab page when the window is made larger.
+    <Fact>
+    Public Sub RightHandControlsStayInsideAWidenedEditor()
+        ResetPreferences(True)
+        Dim frm As New frmMain()
+        frm.Show()
+        frm.OpenRecentFile(TestFile)
+        frm.OpenEstabEditorWindow(3)
+        frm.OpenEstabEditorWindow(4)
+        For Each frmEditor As Form In frm.MdiChildren
+            frmEditor.Size = New Size(700, 600)
+        Next
+        Application.DoEvents()
+
+        For Each strName As String In New String() {"cmdAddRank", "cmdRemoveRank", "txtSelectedEquipmentQty"}
+            Dim ctl As Control = frm.MdiChildren.SelectMany(Function(f) f.Controls.Find(strName, True)).First()
+            Dim rcBounds As Rectangle = ctl.Bounds
+            Dim ctlPage As Control = ctl.Parent
+            While Not TypeOf ctlPage Is TabPage
+                rcBounds.Offset(ctlPage.Location)
+                ctlPage = ctlPage.Parent
+            End While
+            Assert.True(ctlPage.ClientRectangle.Contains(rcBounds), strName & " " & rcBounds.ToString() & " outside " & ctlPage.ClientRectangle.ToString())
+        Next
+
+        GetType(frmMain).GetField("m_docEstab", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(frm, Nothing)
+        frm.Close()
+    End Sub
+
     ' The compile pane shows both output streams of the command it runs, added on the window's
     ' own thread.
     <Fact>
