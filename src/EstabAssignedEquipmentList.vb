@@ -55,12 +55,14 @@ Public Class EstabAssignedEquipmentList
 
         Public Sub Init(ByVal in_docEstabDocument As EstabDocument, ByVal in_xmlUnitEquipmentItem As XmlElement)
             ' Each element must carry a qty attribute and either an ammo-object-id or an
-            ' equipment-object-id attribute. The object ID must resolve in the document.
+            ' equipment-object-id attribute. An object ID that no longer resolves in the document
+            ' leaves the item without a type.
             m_nObjectID = CInt(in_xmlUnitEquipmentItem.SelectSingleNode("@ammo-object-id|@equipment-object-id").InnerText)
             m_nQty = CInt(in_xmlUnitEquipmentItem.SelectSingleNode("@qty").InnerText)
 
             Dim xmlEquipmentObject As XmlElement
             xmlEquipmentObject = in_docEstabDocument.FindObjectByObjectID(m_nObjectID)
+            If xmlEquipmentObject Is Nothing Then Return
             m_strType = xmlEquipmentObject.Name
             m_strName = xmlEquipmentObject.SelectSingleNode("name").InnerText
         End Sub
@@ -138,11 +140,11 @@ Public Class EstabAssignedEquipmentList
 
         'Add all the existing equipment items
         For Each xmlEquipmentItem In xmlEquipmentItems
+            objEquipment = New EstabAssignedEquipmentItem
+            objEquipment.Init(m_docEstabDocument, xmlEquipmentItem)
             ' A reference to an object deleted since is left out, as OnEstabDestroyed drops it from
             ' an open list.
-            If m_docEstabDocument.FindOptionalObjectByObjectID(CInt(xmlEquipmentItem.SelectSingleNode("@ammo-object-id|@equipment-object-id").InnerText)) IsNot Nothing Then
-                objEquipment = New EstabAssignedEquipmentItem
-                objEquipment.Init(m_docEstabDocument, xmlEquipmentItem)
+            If objEquipment.m_strType IsNot Nothing Then
                 InsertEquipmentItem(objEquipment)
             End If
         Next
