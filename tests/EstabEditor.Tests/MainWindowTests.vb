@@ -48,12 +48,9 @@ Public Class MainWindowTests
     <Fact>
     Public Sub EditorAndSearchWindowsReopenAtTheSizeTheyWereClosedAt()
         ResetPreferences(True)
-        Dim fldDocument As Reflection.FieldInfo = GetType(frmMain).GetField("m_docEstab", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         For nRun As Integer = 1 To 2
-            Dim frm As New frmMain()
-            frm.Show()
-            frm.OpenRecentFile(TestFile)
-            Dim doc As EstabDocument = CType(fldDocument.GetValue(frm), EstabDocument)
+            Dim frm As frmMain = OpenMainWindowWithTestFile()
+            Dim doc As EstabDocument = MainWindowDocument(frm)
             For nOpening As Integer = 1 To 2
                 frm.OpenEstabEditorWindow(9)
                 frm.OpenSearchWindow(New EstabSearch.EstabsUsingEquipment(doc, 9))
@@ -69,8 +66,7 @@ Public Class MainWindowTests
                 frmEditor.Close()
                 frmSearch.Close()
             Next
-            fldDocument.SetValue(frm, Nothing)
-            frm.Close()
+            CloseMainWindow(frm)
             ResetPreferences(False)
         Next
 
@@ -87,9 +83,7 @@ Public Class MainWindowTests
     <Fact>
     Public Sub RightHandControlsStayInsideAWidenedEditor()
         ResetPreferences(True)
-        Dim frm As New frmMain()
-        frm.Show()
-        frm.OpenRecentFile(TestFile)
+        Dim frm As frmMain = OpenMainWindowWithTestFile()
         frm.OpenEstabEditorWindow(3)
         frm.OpenEstabEditorWindow(4)
         For Each frmEditor As Form In frm.MdiChildren
@@ -108,8 +102,7 @@ Public Class MainWindowTests
             Assert.True(ctlPage.ClientRectangle.Contains(rcBounds), strName & " " & rcBounds.ToString() & " outside " & ctlPage.ClientRectangle.ToString())
         Next
 
-        GetType(frmMain).GetField("m_docEstab", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(frm, Nothing)
-        frm.Close()
+        CloseMainWindow(frm)
     End Sub
 
     ' The compile pane shows both output streams of the command it runs, added on the window's

@@ -67,11 +67,8 @@ Public Class SearchTests
     <Fact>
     Public Sub SameSearchReusesTheOpenWindow()
         ResetPreferences(True)
-        Dim frm As New frmMain()
-        frm.Show()
-        frm.OpenRecentFile(TestFile)
-        Dim fldDocument As Reflection.FieldInfo = GetType(frmMain).GetField("m_docEstab", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        Dim doc As EstabDocument = CType(fldDocument.GetValue(frm), EstabDocument)
+        Dim frm As frmMain = OpenMainWindowWithTestFile()
+        Dim doc As EstabDocument = MainWindowDocument(frm)
 
         frm.OpenSearchWindow(New EstabSearch.EstabsUsingEquipment(doc, 9))
         frm.OpenSearchWindow(New EstabSearch.WeaponsUsingAmmo(doc, 11))
@@ -83,8 +80,7 @@ Public Class SearchTests
         Assert.Equal(New String() {"Weapons using Ball"}, frm.MdiChildren.Select(Function(f) f.Text).ToArray())
         Assert.Null(doc.FindOptionalObjectByObjectID(9))
 
-        fldDocument.SetValue(frm, Nothing)
-        frm.Close()
+        CloseMainWindow(frm)
     End Sub
 
 End Class

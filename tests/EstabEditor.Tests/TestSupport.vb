@@ -15,6 +15,25 @@ Public Module TestSupport
         Return doc
     End Function
 
+    Private ReadOnly m_fldMainDocument As Reflection.FieldInfo = GetType(frmMain).GetField("m_docEstab", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+
+    Public Function OpenMainWindowWithTestFile() As frmMain
+        Dim frm As New frmMain()
+        frm.Show()
+        frm.OpenRecentFile(TestFile)
+        Return frm
+    End Function
+
+    Public Function MainWindowDocument(ByVal in_frm As frmMain) As EstabDocument
+        Return CType(m_fldMainDocument.GetValue(in_frm), EstabDocument)
+    End Function
+
+    ' The exit prompt only comes while a document is loaded, so the document is let go first.
+    Public Sub CloseMainWindow(ByVal in_frm As frmMain)
+        m_fldMainDocument.SetValue(in_frm, Nothing)
+        in_frm.Close()
+    End Sub
+
     Public Function NewTempFolder() As String
         Dim strFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "estabtest_" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(strFolder)
