@@ -20,20 +20,10 @@ Public Class EditorTests
         Next
     End Sub
 
-    Private Shared Function Populated(ByVal in_docEstab As EstabDocument, ByVal in_nObjectID As Integer) As IEstabObjectEditor
-        Dim xmlObject As XmlElement = in_docEstab.FindObjectByObjectID(in_nObjectID)
-        Dim editor As IEstabObjectEditor
-        Select Case xmlObject.Name
-            Case "side" : editor = New EstabSideEditor()
-            Case "nation" : editor = New EstabNationEditor()
-            Case "service" : editor = New EstabServiceEditor()
-            Case "force" : editor = New EstabForceEditor()
-            Case "vehicle" : editor = New EstabVehicleEditor()
-            Case "weapon" : editor = New EstabWeaponEditor()
-            Case Else : editor = New EstabFormationEffectsEditor()
-        End Select
-        editor.PopulateEditor(in_docEstab, xmlObject)
-        Return editor
+    ' The editor pane the main window opens for an object of its document.
+    Private Shared Function Populated(ByVal in_frm As frmMain, ByVal in_nObjectID As Integer) As IEstabObjectEditor
+        in_frm.OpenEstabEditorWindow(in_nObjectID)
+        Return MainWindowDocument(in_frm).GetObjectWindow(in_nObjectID)
     End Function
 
     ' A force's description has no field in its editor; the document keeps it.
@@ -46,34 +36,37 @@ Public Class EditorTests
     <InlineData(9)>
     <InlineData(14)>
     Public Sub EditorGivesBackTheObjectsValues(ByVal in_nObjectID As Integer)
-        Dim doc As EstabDocument = OpenTestDocument()
-        Dim editor As IEstabObjectEditor = Populated(doc, in_nObjectID)
+        ResetPreferences(True)
+        Dim frm As frmMain = OpenMainWindowWithTestFile()
+        Dim editor As IEstabObjectEditor = Populated(frm, in_nObjectID)
 
-        Dim colExpected As List(Of String) = Values(doc.FindObjectByObjectID(in_nObjectID))
+        Dim colExpected As List(Of String) = Values(MainWindowDocument(frm).FindObjectByObjectID(in_nObjectID))
         colExpected.RemoveAll(Function(s) s.StartsWith("force/description"))
         Assert.Equal(colExpected, Values(editor.GetEstabXML()))
         Assert.Equal(in_nObjectID, editor.GetViewedObjectID())
+        CloseMainWindow(frm)
     End Sub
 
     <Fact>
     Public Sub EditsMadeInTheControlsComeBackInTheXml()
-        Dim doc As EstabDocument = OpenTestDocument()
+        ResetPreferences(True)
+        Dim frm As frmMain = OpenMainWindowWithTestFile()
 
-        Dim ctlSide As Control = CType(Populated(doc, 1), Control)
+        Dim ctlSide As Control = CType(Populated(frm, 1), Control)
         FindControl(Of TextBox)(ctlSide, "txtBasicsConsumptionRate").Text = "400"
         Assert.Equal("400", GetXMLString(CType(ctlSide, IEstabObjectEditor).GetEstabXML(), "basics-consumption-rate"))
 
-        Dim ctlNation As Control = CType(Populated(doc, 2), Control)
+        Dim ctlNation As Control = CType(Populated(frm, 2), Control)
         FindControl(Of TextBox)(ctlNation, "txtNationality").Text = "English"
         Assert.Equal("English", GetXMLString(CType(ctlNation, IEstabObjectEditor).GetEstabXML(), "nationality"))
 
-        Dim ctlService As Control = CType(Populated(doc, 3), Control)
+        Dim ctlService As Control = CType(Populated(frm, 3), Control)
         FindControl(Of ListBox)(ctlService, "lbRanks").SelectedIndex = 1
         FindControl(Of TextBox)(ctlService, "txtRankFullName").Text = "Serjeant"
         Assert.Equal("Serjeant", CType(CType(ctlService, IEstabObjectEditor).GetEstabXML().SelectSingleNode("rank-list/rank[2]"), XmlElement).GetAttribute("full-name"))
 
         ' A headquarters force made a line force loses its HQ flag.
-        Dim ctlForce As Control = CType(Populated(doc, 5), Control)
+        Dim ctlForce As Control = CType(Populated(frm, 5), Control)
         FindControl(Of ComboBox)(ctlForce, "cbCombatClass").SelectedIndex = 0
         FindControl(Of ComboBox)(ctlForce, "cbCommanderRank").SelectedIndex = 2
         Dim xmlForce As XmlElement = CType(ctlForce, IEstabObjectEditor).GetEstabXML()
@@ -81,21 +74,22 @@ Public Class EditorTests
         Assert.Equal("no", GetXMLString(xmlForce, "icon/is-hq"))
         Assert.Equal("2", GetXMLString(xmlForce, "commander-rank"))
 
-        Dim ctlVehicle As Control = CType(Populated(doc, 13), Control)
+        Dim ctlVehicle As Control = CType(Populated(frm, 13), Control)
         FindControl(Of CheckBox)(ctlVehicle, "chkHasTurret").Checked = True
         Assert.Equal("yes", GetXMLString(CType(ctlVehicle, IEstabObjectEditor).GetEstabXML(), "has-turret"))
 
         ' Unticking a fire type drops its performance.
-        Dim ctlWeapon As Control = CType(Populated(doc, 9), Control)
+        Dim ctlWeapon As Control = CType(Populated(frm, 9), Control)
         FindControl(Of CheckedListBox)(ctlWeapon, "lbFireType").SetItemChecked(4, False)
         FindControl(Of TextBox)(ctlWeapon, "txtCalibre").Text = "8"
         Dim xmlWeapon As XmlElement = CType(ctlWeapon, IEstabObjectEditor).GetEstabXML()
         Assert.Equal(New String() {"aper"}, xmlWeapon.SelectNodes("performance-list/performance/@fire-type").Cast(Of XmlNode)().Select(Function(n) n.Value).ToArray())
         Assert.Equal("8", GetXMLString(xmlWeapon, "calibre"))
 
-        Dim ctlFormation As Control = CType(Populated(doc, 15), Control)
+        Dim ctlFormation As Control = CType(Populated(frm, 15), Control)
         FindControl(Of ComboBox)(ctlFormation, "cbSecurityLeft").SelectedIndex = 0
         Assert.Equal("max", GetXMLString(CType(ctlFormation, IEstabObjectEditor).GetEstabXML(), "security/left"))
+        CloseMainWindow(frm)
     End Sub
 
     ' A reference to a deleted object is left out, so the force or vehicle still opens.
