@@ -258,7 +258,7 @@ Public Class EstabAssignedEquipmentList
             m_nAmmoCount += 1
         End If
 
-        'Removed items are not subtracted from the counts, so keep the index inside the list
+        'Keep the index inside the list
         If nInsertIndex > Me.lvEquipment.Items.Count Then
             nInsertIndex = Me.lvEquipment.Items.Count
         End If
@@ -266,6 +266,18 @@ Public Class EstabAssignedEquipmentList
         Me.lvEquipment.Items.Insert(nInsertIndex, lvi)
         Return lvi
     End Function
+
+    ''' <summary>
+    ''' Takes a row that is being removed out of its group's count, so later rows land in the right
+    ''' group.
+    ''' </summary>
+    Private Sub UncountEquipmentItem(ByVal in_lvi As ListViewItem)
+        Select Case CType(in_lvi.Tag, EstabAssignedEquipmentItem).m_strType
+            Case "vehicle" : m_nVehicleCount -= 1
+            Case "weapon" : m_nWeaponCount -= 1
+            Case "ammo" : m_nAmmoCount -= 1
+        End Select
+    End Sub
 
     Private Sub UpdateSelectedEquipment()
         Dim lvi As ListViewItem
@@ -312,6 +324,7 @@ Public Class EstabAssignedEquipmentList
 
         Public Sub RemoveEquipment(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
+                CType(m_lviListItem.ListView.Parent, EstabAssignedEquipmentList).UncountEquipmentItem(m_lviListItem)
                 m_lviListItem.Remove()
             Catch objException As Exception
                 EstabStandardDialogs.DisplayException(objException)
@@ -334,9 +347,9 @@ Public Class EstabAssignedEquipmentList
         If Me.lvEquipment.SelectedItems.Count > 0 Then
             Dim nQty As Integer
             Dim bValidQty As Boolean
-            ' Text that IsNumeric rejects, or a negative number, leaves bValidQty False, so the
-            ' box turns red and the item keeps its last valid quantity.
-            If IsNumeric(Me.txtSelectedEquipmentQty.Text) Then
+            ' Text that IsNumeric rejects, a number beyond the Integer range, or a negative number
+            ' leaves bValidQty False, so the box turns red and the item keeps its last valid quantity.
+            If IsNumeric(Me.txtSelectedEquipmentQty.Text) AndAlso Math.Abs(CDbl(Me.txtSelectedEquipmentQty.Text)) < Integer.MaxValue Then
                 nQty = CInt(Me.txtSelectedEquipmentQty.Text)
                 If nQty < 0 Then
                     bValidQty = False
@@ -371,6 +384,7 @@ Public Class EstabAssignedEquipmentList
         For Each lvi In Me.lvEquipment.Items
             objEquipment = CType(lvi.Tag, EstabAssignedEquipmentItem)
             If objEquipment.m_nObjectID = in_nEstabID Then
+                UncountEquipmentItem(lvi)
                 Me.lvEquipment.Items.Remove(lvi)
             End If
         Next

@@ -354,6 +354,7 @@ Public Class EstabDocument
         Dim xmlTemplate As New XmlDocument()
         Dim theStream As Stream = Me.GetType().Assembly.GetManifestResourceStream(strTemplateResource)
         xmlTemplate.Load(theStream)
+        theStream.Close()
 
         Return xmlTemplate
     End Function
@@ -409,6 +410,12 @@ Public Class EstabDocument
         xmlExistingObject.ParentNode.AppendChild(xmlNewObject)
 
         NotifyNewObjectAdded(xmlNewObject)
+        ' Copied nations, services and forces are new objects too, so each gets its own id and
+        ' is added after its parent.
+        For Each xmlChild As XmlElement In xmlNewObject.SelectNodes(".//nation|.//service|.//force")
+            xmlChild.SetAttribute("id", DetermineNextObjectID())
+            NotifyNewObjectAdded(xmlChild)
+        Next
 
         Return xmlNewObject
     End Function
@@ -670,6 +677,7 @@ FinishedWithPerformances:
         m_strFilename = Nothing
         m_xmlEstabXML = New XmlDocument()
         m_xmlEstabXML.Load(theStream)
+        theStream.Close()
 
         m_colObjectWindows = New Hashtable()
         m_colSearchProviders = New ArrayList()

@@ -50,6 +50,7 @@ Public Module EstabEditorFunctions
         ' Copies the 20x7 sample text strip from the sheet, recolouring its black pixels to the
         ' designation colour.
         in_grDestination.DrawImage(GetForceIconImages(), New Rectangle(in_ptPosition.X, in_ptPosition.Y, 20, 7), 1, 483, 20, 7, GraphicsUnit.Pixel, iaDesignationText)
+        iaDesignationText.Dispose()
     End Sub
 
     Public Sub SetComboBoxEnum(ByVal in_cbEnumCombo As System.Windows.Forms.ComboBox, ByVal in_xmlParentElement As System.Xml.XmlElement, ByVal in_strEnumNodeName As String)
@@ -179,6 +180,8 @@ Public Module EstabEditorFunctions
         in_grDestination.FillRectangle(brushBlack, in_ptPosition.X, in_ptPosition.Y, 4, 3)
         in_grDestination.FillRectangle(brushBlack, in_ptPosition.X, in_ptPosition.Y + 3, 1, 2)
         in_grDestination.FillRectangle(brushGray, in_ptPosition.X + 1, in_ptPosition.Y + 3, 1, 2)
+        brushBlack.Dispose()
+        brushGray.Dispose()
     End Sub
 
     Public Sub DrawForceSize(ByVal in_grDestination As System.Drawing.Graphics, ByVal in_ptPosition As System.Drawing.Point, ByVal in_nForceSize As Integer)
@@ -274,6 +277,11 @@ Public Module EstabEditorFunctions
         If (in_IncludeSampleText = EstabForceIconTextOption.IncludeSampleText) Then
             DrawSampleText(grForce, New Point(7, 15), EstabXMLFunctions.GetEstabXMLColor(CType(in_xmlForceIcon.SelectSingleNode("designation-color"), System.Xml.XmlElement)))
         End If
+
+        grForce.Dispose()
+        brushBkgd.Dispose()
+        penLight.Dispose()
+        penDark.Dispose()
 
         ' The caller owns the returned bitmap.
         Return bmForce
@@ -386,6 +394,7 @@ Public Module EstabEditorFunctions
 
                 frmSelector.ShowDialog(frmMain.Instance)
                 OldRankIndexToNewIndex(in_nOldRankIndex) = frmSelector.GetNewRank()
+                frmSelector.Dispose()
             End If
 
             Return OldRankIndexToNewIndex(in_nOldRankIndex)

@@ -626,7 +626,7 @@ Partial Class EstabForceEditor
         Me.cbForceSize.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.cbForceSize.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.cbForceSize.Items.AddRange(New Object() {"army-group", "army", "corps", "division", "brigade", "battalion", "company", "platoon", "section"})
+        Me.cbForceSize.Items.AddRange(New Object() {"army-group", "army", "corps", "division", "brigade", "regiment", "battalion", "company", "platoon", "section"})
         Me.cbForceSize.Location = New System.Drawing.Point(104, 130)
         Me.cbForceSize.MaxDropDownItems = 16
         Me.cbForceSize.Name = "cbForceSize"

@@ -100,6 +100,8 @@ Public Class EstabForceEditor
         equipAssignedEquipment.AllowAmmo = False
         equipAssignedEquipment.Document = in_docEstabDocument
         equipAssignedEquipment.Populate(in_xmlEstabXML.SelectSingleNode("equipment-list"))
+        ' The stored ammo is listed too, since GetEstabXML writes the ammo-list from this control.
+        equipAssignedEquipment.Populate(in_xmlEstabXML.SelectSingleNode("ammo-list"))
 
         '' Icon stuff
         Dim xmlIconXML As XmlElement = in_xmlEstabXML.SelectSingleNode("icon")

@@ -124,6 +124,8 @@ Public Class EstabImageSelector
 
         End If
 
+        ' The replaced bitmap is let go, so its file is not held open.
+        If picImagePreview.Image IsNot Nothing Then picImagePreview.Image.Dispose()
         picImagePreview.Image = bmpImage
 
         m_nDisplayedImageID = nSelectedImageID

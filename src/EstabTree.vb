@@ -390,6 +390,7 @@ Public Class EstabTree
             in_grGraphics.DrawLine(drwPen, rectBounds.Left, nLine - 1, rectBounds.Right, nLine - 1)
             in_grGraphics.DrawLine(drwPen, rectBounds.Left, nLine, rectBounds.Right, nLine)
         End If
+        drwPen.Dispose()
     End Sub
 
     ''' <summary>

@@ -76,8 +76,9 @@ Partial Public Class EstabWeaponEditor
 
         Next nPerformanceIndex
 
-        ' Index 2 is the Armaments page in the designer's tab order.
-        TabControl1.TabPages.Item(2).Visible = False
+        ' Index 2 is the Armaments page in the designer's tab order. Taking it out of the tab
+        ' control hides its tab; its list below still carries the armaments into GetEstabXML.
+        TabControl1.TabPages.Remove(TabControl1.TabPages.Item(2))
 
         equipArmaments.Document = in_docEstabDocument
         equipArmaments.AllowWeapons = True

@@ -433,7 +433,8 @@ Public Class EstabObjectList
             Dim rcEstab As Rectangle = GetItemRectSafe(nIndex)
             ' Moves to the slot after this item when the cursor is nearer its bottom edge than its
             ' top. Example: top 26, bottom 39, Y 35 gives 4 < 9, so the index becomes one higher.
-            If rcEstab.Bottom - myPointClient.Y < (myPointClient.Y - rcEstab.Top) Then
+            ' Below the last item the index stays -1, which offers no drop.
+            If nIndex <> -1 And rcEstab.Bottom - myPointClient.Y < (myPointClient.Y - rcEstab.Top) Then
                 nIndex = nIndex + 1
             End If
 
@@ -455,16 +456,21 @@ Public Class EstabObjectList
 
                 If (nIndex <> -1) Then
                     Dim rcNew As Rectangle = GetItemRectSafe(nIndex)
-                    g.DrawLine(New Pen(lbEstabs.ForeColor), rcNew.Left, rcNew.Top, rcNew.Right, rcNew.Top)
+                    Using penLine As New Pen(lbEstabs.ForeColor)
+                        g.DrawLine(penLine, rcNew.Left, rcNew.Top, rcNew.Right, rcNew.Top)
+                    End Using
                 End If
 
                 If (m_nOldHighlight <> -1) Then
                     Dim rcNew As Rectangle = GetItemRectSafe(m_nOldHighlight)
-                    g.DrawLine(New Pen(lbEstabs.BackColor), rcNew.Left, rcNew.Top, rcNew.Right, rcNew.Top)
+                    Using penLine As New Pen(lbEstabs.BackColor)
+                        g.DrawLine(penLine, rcNew.Left, rcNew.Top, rcNew.Right, rcNew.Top)
+                    End Using
                 End If
 
                 m_nOldHighlight = nIndex
             End If
+            g.Dispose()
 
             If (nIndex <> -1) Then
                 e.Effect = DragDropEffects.Move
@@ -513,8 +519,11 @@ Public Class EstabObjectList
 
         If (m_nOldHighlight <> -1) Then
             Dim rcOld As Rectangle = GetItemRectSafe(m_nOldHighlight)
-            g.DrawLine(New Pen(lbEstabs.BackColor), rcOld.Left, rcOld.Top, rcOld.Right, rcOld.Top)
+            Using penLine As New Pen(lbEstabs.BackColor)
+                g.DrawLine(penLine, rcOld.Left, rcOld.Top, rcOld.Right, rcOld.Top)
+            End Using
         End If
+        g.Dispose()
 
         m_nOldHighlight = -1
     End Sub
@@ -563,8 +572,8 @@ Public Class EstabObjectList
             End If
 
         ElseIf e.KeyCode = Keys.Insert Then
-            ' Insert always requests a new "weapon" with parent -2, whatever type this list shows.
-            RaiseEvent NewObject("weapon", -2)
+            ' Insert requests a new record of the type this list shows, with parent -2.
+            RaiseEvent NewObject(m_strObjectType, -2)
         End If
     End Sub
 

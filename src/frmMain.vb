@@ -419,16 +419,17 @@ Public Class frmMain
 	Private Sub mnuCompileEstab_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCompileEstab.Click
 		Try
 			If EstabEditor.Preferences.Instance().WarnAboutSaveBeforeCompile = True Then
-				Dim dlgConfirm As New CompileSaveWarning
+				Using dlgConfirm As New CompileSaveWarning
 
-				If (dlgConfirm.ShowDialog(Me) = DialogResult.No) Then
-					Return
-				End If
+					If (dlgConfirm.ShowDialog(Me) = DialogResult.No) Then
+						Return
+					End If
 
-				' DontAskAgain is stored only when the user went on with the compile.
-				If dlgConfirm.DontAskAgain Then
-					EstabEditor.Preferences.Instance().WarnAboutSaveBeforeCompile = False
-				End If
+					' DontAskAgain is stored only when the user went on with the compile.
+					If dlgConfirm.DontAskAgain Then
+						EstabEditor.Preferences.Instance().WarnAboutSaveBeforeCompile = False
+					End If
+				End Using
 			End If
 
 			' Edits held in open editor windows are applied to the document first, so the saved

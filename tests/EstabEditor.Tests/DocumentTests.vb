@@ -112,6 +112,23 @@ Public Class DocumentTests
         doc.MoveObject(16, 9, Relationship.After)
 
         Assert.Equal(New String() {"9", "16", "10"}, Ids(doc.GetObjectsOfType("weapon")))
+
+        ' A copied service's forces are new objects: saved and opened again, and deleted with the
+        ' copy, they leave the originals as they were.
+        Dim listener As New RecordingListener()
+        doc.AddListener(listener)
+        doc.DuplicateObject(3)
+        Assert.Equal(New Integer() {17, 18, 19, 20}, listener.Added.ToArray())
+        Assert.Equal(New String() {"4", "5", "6", "8", "18", "19", "20"}, Ids(doc.GetObjectsOfType("force")))
+        Dim strFile As String = IO.Path.Combine(NewTempFolder(), "copied.xml")
+        doc.Save(strFile)
+        Dim docRead As New EstabDocument()
+        docRead.Open(strFile)
+        Assert.Equal("Rifle Company", GetXMLString(docRead.FindObjectByObjectID(18), "name"))
+
+        doc.DeleteObject(17)
+        Assert.Equal(New String() {"4", "5", "6", "8"}, Ids(doc.GetObjectsOfType("force")))
+        Assert.Equal("Rifle Company", GetXMLString(doc.FindObjectByObjectID(4), "name"))
     End Sub
 
     <Fact>

@@ -26,11 +26,13 @@ Public Class EditorTests
         Return MainWindowDocument(in_frm).GetObjectWindow(in_nObjectID)
     End Function
 
-    ' A force's description has no field in its editor; the document keeps it.
+    ' A force's description has no field in its editor; the document keeps it. Force 4 has ammo,
+    ' force 5 is a regiment.
     <Theory>
     <InlineData(1)>
     <InlineData(2)>
     <InlineData(3)>
+    <InlineData(4)>
     <InlineData(5)>
     <InlineData(13)>
     <InlineData(9)>
@@ -109,6 +111,28 @@ Public Class EditorTests
             lstEquipment.AddEquipmentXML(xmlDoc, xmlArmaments, "weapon", "armament", "equipment-object-id", "equipment-name", "qty")
             Assert.Equal("<armaments><armament equipment-object-id=""9"" equipment-name=""Rifle"" qty=""100"" /></armaments>", xmlArmaments.OuterXml)
         End Using
+    End Sub
+
+    ' A typed quantity is kept only while it is a whole number from 0 up within the Integer range.
+    <Fact>
+    Public Sub TypedQuantityOutOfRangeTurnsRedAndKeepsTheLastOne()
+        ResetPreferences(True)
+        Dim frm As frmMain = OpenMainWindowWithTestFile()
+        Dim ctlForce As Control = CType(Populated(frm, 4), Control)
+        Dim lvEquipment As ListView = FindControl(Of ListView)(ctlForce, "lvEquipment")
+        Dim txtQty As TextBox = FindControl(Of TextBox)(ctlForce, "txtSelectedEquipmentQty")
+        FindControl(Of TabControl)(ctlForce, "tabEditPages").SelectedIndex = 1
+        lvEquipment.Items(1).Selected = True
+        Assert.Equal("Rifle", lvEquipment.Items(1).SubItems(1).Text)
+
+        txtQty.Text = "150"
+        For Each strTyped As String In New String() {"99999999999", "-3", "many"}
+            txtQty.Text = strTyped
+            Assert.Equal(Color.Red, txtQty.ForeColor)
+        Next
+        Assert.Equal("150", lvEquipment.Items(1).SubItems(2).Text)
+        Assert.Equal("150", CType(CType(ctlForce, IEstabObjectEditor).GetEstabXML().SelectSingleNode("equipment-list/equipment[@name='Rifle']"), XmlElement).GetAttribute("qty"))
+        CloseMainWindow(frm)
     End Sub
 
     <Fact>
