@@ -419,17 +419,18 @@ Public Class frmMain
 	Private Sub mnuCompileEstab_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCompileEstab.Click
 		Try
 			If EstabEditor.Preferences.Instance().WarnAboutSaveBeforeCompile = True Then
-				Using dlgConfirm As New CompileSaveWarning
+				Dim dlgConfirm As New CompileSaveWarning
 
-					If (dlgConfirm.ShowDialog(Me) = DialogResult.No) Then
-						Return
-					End If
+				If (dlgConfirm.ShowDialog(Me) = DialogResult.No) Then
+					dlgConfirm.Dispose()
+					Return
+				End If
 
-					' DontAskAgain is stored only when the user went on with the compile.
-					If dlgConfirm.DontAskAgain Then
-						EstabEditor.Preferences.Instance().WarnAboutSaveBeforeCompile = False
-					End If
-				End Using
+				' DontAskAgain is stored only when the user went on with the compile.
+				If dlgConfirm.DontAskAgain Then
+					EstabEditor.Preferences.Instance().WarnAboutSaveBeforeCompile = False
+				End If
+				dlgConfirm.Dispose()
 			End If
 
 			' Edits held in open editor windows are applied to the document first, so the saved
