@@ -370,11 +370,11 @@ Public Module EstabEditorFunctions
         ''' prompt again.
         ''' </summary>
         Public Sub MapAllOldRanksToIndex(ByVal in_nNewRankIndex As Integer)
-            Dim nlndex As Integer
+            Dim nIndex As Integer
 
-            For nlndex = LBound(OldRanks) To UBound(OldRanks)
-                OldRankIndexToNewIndex(nlndex) = in_nNewRankIndex
-            Next nlndex
+            For nIndex = LBound(OldRanks) To UBound(OldRanks)
+                OldRankIndexToNewIndex(nIndex) = in_nNewRankIndex
+            Next nIndex
 
         End Sub
 

@@ -87,7 +87,7 @@ Partial Class EstabForceEditor
     Friend WithEvents txtFuelLoad As System.Windows.Forms.TextBox
     Friend WithEvents txtBasicsConsumptionRate As System.Windows.Forms.TextBox
     Friend WithEvents Label26 As System.Windows.Forms.Label
-    Friend WithEvents blahblah As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
     Friend WithEvents equipAssignedEquipment As EstabEditor.EstabAssignedEquipmentList
     Friend WithEvents Label13 As System.Windows.Forms.Label
     Friend WithEvents txtPersonnelClone As System.Windows.Forms.TextBox
@@ -145,7 +145,7 @@ Partial Class EstabForceEditor
         Me.cbCombatClass = New System.Windows.Forms.ComboBox
         Me.Label2 = New System.Windows.Forms.Label
         Me.cbForceType = New System.Windows.Forms.ComboBox
-        Me.blahblah = New System.Windows.Forms.TabPage
+        Me.TabPage2 = New System.Windows.Forms.TabPage
         Me.txtBasicsConsumptionRate = New System.Windows.Forms.TextBox
         Me.Label26 = New System.Windows.Forms.Label
         Me.txtFuelLoad = New System.Windows.Forms.TextBox
@@ -175,7 +175,7 @@ Partial Class EstabForceEditor
         Me.GroupBox1.SuspendLayout()
         Me.pnlColumn1.SuspendLayout()
         Me.GroupBox2.SuspendLayout()
-        Me.blahblah.SuspendLayout()
+        Me.TabPage2.SuspendLayout()
         Me.TabPage3.SuspendLayout()
         CType(Me.pbSampleIconMilitary, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.pbSampleIconPicture, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -207,7 +207,7 @@ Partial Class EstabForceEditor
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.tabEditPages.Controls.Add(Me.TabPage1)
-        Me.tabEditPages.Controls.Add(Me.blahblah)
+        Me.tabEditPages.Controls.Add(Me.TabPage2)
         Me.tabEditPages.Controls.Add(Me.TabPage3)
         Me.tabEditPages.Location = New System.Drawing.Point(8, 40)
         Me.tabEditPages.Name = "tabEditPages"
@@ -717,18 +717,18 @@ Partial Class EstabForceEditor
         Me.cbForceType.Size = New System.Drawing.Size(88, 21)
         Me.cbForceType.TabIndex = 1
         '
-        'blahblah
+        'TabPage2
         '
-        Me.blahblah.Controls.Add(Me.equipAssignedEquipment)
-        Me.blahblah.Controls.Add(Me.txtBasicsConsumptionRate)
-        Me.blahblah.Controls.Add(Me.Label26)
-        Me.blahblah.Controls.Add(Me.txtFuelLoad)
-        Me.blahblah.Controls.Add(Me.Label38)
-        Me.blahblah.Location = New System.Drawing.Point(4, 22)
-        Me.blahblah.Name = "blahblah"
-        Me.blahblah.Size = New System.Drawing.Size(392, 334)
-        Me.blahblah.TabIndex = 1
-        Me.blahblah.Text = "Equipment/Supply"
+        Me.TabPage2.Controls.Add(Me.equipAssignedEquipment)
+        Me.TabPage2.Controls.Add(Me.txtBasicsConsumptionRate)
+        Me.TabPage2.Controls.Add(Me.Label26)
+        Me.TabPage2.Controls.Add(Me.txtFuelLoad)
+        Me.TabPage2.Controls.Add(Me.Label38)
+        Me.TabPage2.Location = New System.Drawing.Point(4, 22)
+        Me.TabPage2.Name = "TabPage2"
+        Me.TabPage2.Size = New System.Drawing.Size(392, 334)
+        Me.TabPage2.TabIndex = 1
+        Me.TabPage2.Text = "Equipment/Supply"
         '
         'txtBasicsConsumptionRate
         '
@@ -982,8 +982,8 @@ Partial Class EstabForceEditor
         Me.pnlColumn1.ResumeLayout(False)
         Me.GroupBox2.ResumeLayout(False)
         Me.GroupBox2.PerformLayout()
-        Me.blahblah.ResumeLayout(False)
-        Me.blahblah.PerformLayout()
+        Me.TabPage2.ResumeLayout(False)
+        Me.TabPage2.PerformLayout()
         Me.TabPage3.ResumeLayout(False)
         CType(Me.pbSampleIconMilitary, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.pbSampleIconPicture, System.ComponentModel.ISupportInitialize).EndInit()

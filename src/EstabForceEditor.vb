@@ -390,7 +390,7 @@ Public Class EstabForceEditor
 
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbSubForceType.SelectedIndexChanged
+    Private Sub cbSubForceType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbSubForceType.SelectedIndexChanged
 
     End Sub
 

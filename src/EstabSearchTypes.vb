@@ -164,9 +164,9 @@ Public Module EstabSearchTypes
         ''' entry is not listed.
         ''' </summary>
         Private Function FindSearchItem(ByVal in_nObjectID As Integer) As AbstractSearchItem
-            For Each lviResult As AbstractSearchItem In m_colSearchResults
-                If lviResult.ObjectID = in_nObjectID Then
-                    Return (lviResult)
+            For Each ResultItem As AbstractSearchItem In m_colSearchResults
+                If ResultItem.ObjectID = in_nObjectID Then
+                    Return (ResultItem)
                 End If
             Next
 

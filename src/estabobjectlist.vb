@@ -143,10 +143,10 @@ Public Class EstabObjectList
         ' The selection is cleared first so that an id not in the list leaves nothing selected.
         lbEstabs.SelectedItem = Nothing
 
-        Dim temp As EstabEquipmentItem
-        For Each temp In lbEstabs.Items
-            If temp.ObjectID = nEstabID Then
-                lbEstabs.SelectedItem = CType(temp, EstabEquipmentItem)
+        Dim eliEquipment As EstabEquipmentItem
+        For Each eliEquipment In lbEstabs.Items
+            If eliEquipment.ObjectID = nEstabID Then
+                lbEstabs.SelectedItem = eliEquipment
                 Exit Sub
             End If
         Next
@@ -528,7 +528,7 @@ Public Class EstabObjectList
         m_nOldHighlight = -1
     End Sub
 
-    Private Sub m_docEstabDocument_EstabMoved(ByVal in_xmlEstabXML As System.Xml.XmlElement, ByVal in_xmlRelativeEstabID As System.Xml.XmlElement, ByVal in_Relation As Relationship) Handles m_docEstabDocument.EstabMoved
+    Private Sub m_docEstabDocument_EstabMoved(ByVal in_xmlEstabXML As System.Xml.XmlElement, ByVal in_xmlRelativeEstabXML As System.Xml.XmlElement, ByVal in_Relation As Relationship) Handles m_docEstabDocument.EstabMoved
         Dim nTargetIndex As Integer
         Dim nInsertionIndex As Integer
 
@@ -538,7 +538,7 @@ Public Class EstabObjectList
 
         nIndexOfMovingEstab = Me.IndexOfEstabObject(CInt(in_xmlEstabXML.GetAttribute("id")))
 
-        nTargetIndex = Me.IndexOfEstabObject(CInt(in_xmlRelativeEstabID.GetAttribute("id")))
+        nTargetIndex = Me.IndexOfEstabObject(CInt(in_xmlRelativeEstabXML.GetAttribute("id")))
         nInsertionIndex = nTargetIndex
         If in_Relation = Relationship.After Then nInsertionIndex = nInsertionIndex + 1
 
