@@ -90,7 +90,7 @@ Public Module EstabContextMenuModule
             Dim mnu As MenuItem
             ' An object ID of -2 suppresses Open, Delete and both Insert items. Open is the only
             ' item marked as default.
-            If m_nObjectID <> -2 And m_Environment <> MenuContext.ObjectEditor Then
+            If m_nObjectID <> EstabEditorConstants.kObjectID_Root And m_Environment <> MenuContext.ObjectEditor Then
                 mnu = MenuItems.Add("Open", AddressOf Open)
                 mnu.DefaultItem = True
             End If
@@ -110,7 +110,7 @@ Public Module EstabContextMenuModule
                 MenuItems.Add("Locate", AddressOf LocateInNavigator)
             End If
 
-            If m_Environment <> MenuContext.InsideObjectEditor And m_nObjectID <> -2 Then
+            If m_Environment <> MenuContext.InsideObjectEditor And m_nObjectID <> EstabEditorConstants.kObjectID_Root Then
                 MenuItems.Add("-")
                 MenuItems.Add("Delete", AddressOf DeleteEstab)
             End If
@@ -124,7 +124,7 @@ Public Module EstabContextMenuModule
                     MenuItems.Add("Duplicate", AddressOf Duplicate)
                 End If
                 ' Insert Above and Below appear only in the unsorted Navigator context.
-                If m_Environment = MenuContext.Navigator And m_nObjectID <> -2 Then
+                If m_Environment = MenuContext.Navigator And m_nObjectID <> EstabEditorConstants.kObjectID_Root Then
                     MenuItems.Add("Insert New " + m_xmlObject.Name + " Above", AddressOf InsertNewBefore)
                     MenuItems.Add("Insert New " + m_xmlObject.Name + " Below", AddressOf InsertNewAfter)
                 End If

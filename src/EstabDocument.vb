@@ -126,7 +126,7 @@ Public Class EstabDocument
     Public Function FindObjectByObjectID(ByVal in_nObjectID As Integer) As XmlElement
         ' -2 is the reserved ID for the document root. An unknown ID returns Nothing, because a
         ' Hashtable lookup of a missing key gives Nothing.
-        If in_nObjectID = -2 Then Return m_xmlEstabXML.DocumentElement
+        If in_nObjectID = EstabEditorConstants.kObjectID_Root Then Return m_xmlEstabXML.DocumentElement
 
         Return CType(m_colEstabIndex(in_nObjectID), XmlElement)
     End Function
@@ -134,8 +134,8 @@ Public Class EstabDocument
     Public Function FindOptionalObjectByObjectID(ByVal in_nObjectID As Integer) As XmlElement
         ' -1 means no object. Unlike FindObjectByObjectID, an unknown ID is checked explicitly and
         ' returns Nothing.
-        If in_nObjectID = -1 Then Return Nothing
-        If in_nObjectID = -2 Then Return m_xmlEstabXML.DocumentElement
+        If in_nObjectID = EstabEditorConstants.kObjectID_Null Then Return Nothing
+        If in_nObjectID = EstabEditorConstants.kObjectID_Root Then Return m_xmlEstabXML.DocumentElement
         If m_colEstabIndex.ContainsKey(in_nObjectID) Then
             Return CType(m_colEstabIndex(in_nObjectID), XmlElement)
         Else
@@ -200,7 +200,7 @@ Public Class EstabDocument
         If in_xmlEstabObject.HasAttribute("id") Then
             lngEstabObjectID = CInt(in_xmlEstabObject.GetAttribute("id"))
         Else
-            lngEstabObjectID = -1
+            lngEstabObjectID = EstabEditorConstants.kObjectID_Null
         End If
 
         Dim xmlEstabObjectOld As XmlElement = FindObjectByObjectID(lngEstabObjectID)
@@ -646,16 +646,16 @@ FinishedWithPerformances:
         End If
 
         nDocumentVersion = Integer.Parse(strDocVersion)
-        If nDocumentVersion > 3 Then
-            Throw New System.Exception("This file is version " & nDocumentVersion & ", but this editor can only open version " & 3 & " or lower.")
-        ElseIf nDocumentVersion < 3 Then
-            MsgBox("This file is a version " + nDocumentVersion.ToString + " file, and will be converted to version " + CStr(3) + " during loading.")
+        If nDocumentVersion > EstabEditorConstants.kEstabXML_CurrentFileVersion Then
+            Throw New System.Exception("This file is version " & nDocumentVersion & ", but this editor can only open version " & EstabEditorConstants.kEstabXML_CurrentFileVersion & " or lower.")
+        ElseIf nDocumentVersion < EstabEditorConstants.kEstabXML_CurrentFileVersion Then
+            MsgBox("This file is a version " + nDocumentVersion.ToString + " file, and will be converted to version " + CStr(EstabEditorConstants.kEstabXML_CurrentFileVersion) + " during loading.")
             ConvertFileVersion1To2(m_xmlEstabXML, nDocumentVersion)
             ConvertFileVersion2To3(m_xmlEstabXML, nDocumentVersion)
 
             ' Both steps must leave the version at 3. Anything else is reported as a failed
             ' conversion.
-            If nDocumentVersion <> 3 Then
+            If nDocumentVersion <> EstabEditorConstants.kEstabXML_CurrentFileVersion Then
                 Throw New Exception("The file was unable to be converted!")
             End If
         End If

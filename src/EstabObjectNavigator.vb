@@ -140,9 +140,9 @@ Public Class EstabObjectNavigator
 
     Private Sub UpdateUI()
         ' An ID of -1 means nothing is selected in that list.
-        Me.cmdDeleteWeapon.Enabled = (Me.ctrlWeapons.SelectedEstabID <> -1)
-        Me.cmdDeleteAmmo.Enabled = (Me.ctrlAmmo.SelectedEstabID <> -1)
-        Me.cmdDeleteVehicle.Enabled = (Me.ctrlVehicles.SelectedEstabID <> -1)
+        Me.cmdDeleteWeapon.Enabled = (Me.ctrlWeapons.SelectedEstabID <> EstabEditorConstants.kObjectID_Null)
+        Me.cmdDeleteAmmo.Enabled = (Me.ctrlAmmo.SelectedEstabID <> EstabEditorConstants.kObjectID_Null)
+        Me.cmdDeleteVehicle.Enabled = (Me.ctrlVehicles.SelectedEstabID <> EstabEditorConstants.kObjectID_Null)
     End Sub
 
     Private Sub ctrlForceTree_EstabSelected(ByVal in_nObjectID As Integer) Handles ctrlForceTree.EstabSelected
@@ -167,7 +167,7 @@ Public Class EstabObjectNavigator
 
     Private Sub cmdNewWeapon_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNewWeapon.Click
         ' The New buttons always send -2 as the parent ID, so NewObject handlers must accept it.
-        RaiseEvent NewObject("weapon", -2)
+        RaiseEvent NewObject("weapon", EstabEditorConstants.kObjectID_Root)
     End Sub
 
     Private Sub cmdDeleteWeapon_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDeleteWeapon.Click
@@ -176,7 +176,7 @@ Public Class EstabObjectNavigator
     End Sub
 
     Private Sub cmdNewAmmo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNewAmmo.Click
-        RaiseEvent NewObject("ammo", -2)
+        RaiseEvent NewObject("ammo", EstabEditorConstants.kObjectID_Root)
     End Sub
 
     Private Sub cmdDeleteAmmo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDeleteAmmo.Click
@@ -188,7 +188,7 @@ Public Class EstabObjectNavigator
     End Sub
 
     Private Sub cmdNewVehicle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNewVehicle.Click
-        RaiseEvent NewObject("vehicle", -2)
+        RaiseEvent NewObject("vehicle", EstabEditorConstants.kObjectID_Root)
     End Sub
 
     Private Sub cmdDeleteVehicle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDeleteVehicle.Click

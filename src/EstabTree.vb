@@ -75,7 +75,7 @@ Public Class EstabTree
             ' A parent without an id can only be the root, so it is mapped to the root's -2 tag.
             ' Sides added at the top level then land under the "Estabs" node.
             If (strParentId = "") Then
-                strParentId = (-2).ToString()
+                strParentId = EstabEditorConstants.kObjectID_Root.ToString()
             End If
             Dim nodParentNode As TreeNode = FindNodeFromObjectID(CType(strParentId, Integer))
 
@@ -122,7 +122,7 @@ Public Class EstabTree
 
         ' The root "estab-data" element has no id, so its node is tagged -2. Other code relies on
         ' this: added items with no parent id attach here, and the root is never dragged.
-        Dim nObjectID As Integer = -2
+        Dim nObjectID As Integer = EstabEditorConstants.kObjectID_Root
         If (in_xmlEstab.HasAttribute("id")) Then
             nObjectID = CType(in_xmlEstab.GetAttribute("id"), Long)
         End If
@@ -285,7 +285,7 @@ Public Class EstabTree
         Dim nObjectID As Integer = CType(nodTreeNode.Tag, Integer)
         ' The -2 root node cannot be dragged. A drag only starts for items that have an id in the
         ' document.
-        If (nObjectID <> -2) Then
+        If (nObjectID <> EstabEditorConstants.kObjectID_Root) Then
             Dim xmlDragEstab As XmlElement = m_docEstabDocument.FindObjectByObjectID(nObjectID)
             DoDragDrop(EstabDragDrop.CreateEstabDragDropObject(xmlDragEstab), DragDropEffects.Move)
         End If

@@ -176,7 +176,7 @@ Partial Public Class EstabWeaponEditor
     Private Sub lbFireType_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles lbFireType.ItemCheck
         ' ItemCheck fires before the box changes, so NewValue is read, not GetItemChecked. Any
         ' state other than Unchecked (0) enables the editor, including Indeterminate.
-        m_wpePerformanceEditors(e.Index).Enabled = (e.NewValue <> 0)
+        m_wpePerformanceEditors(e.Index).Enabled = (e.NewValue <> CheckState.Unchecked)
     End Sub
 
     Public Sub OnEstabDestroyed(ByVal in_nEstabID As Integer, ByVal in_xmlEstabXML As XmlElement) Handles m_docEstabDocument.EstabDeleted

@@ -4,7 +4,7 @@ Public Class EstabWeaponPerformanceEditor
 
     Private m_docEstabDocument As EstabDocument
 
-    Private m_nAmmoObjectID As Integer = -1
+    Private m_nAmmoObjectID As Integer = EstabEditorConstants.kObjectID_Null
     Private m_xmlAmmoObject As Xml.XmlElement
     ''' <summary>
     ''' Set while code fills the range boxes, so their TextChanged handlers do not copy the text
@@ -71,7 +71,7 @@ Public Class EstabWeaponPerformanceEditor
     Public Sub SetAmmo(ByVal in_xmlAmmo As Xml.XmlElement)
         m_xmlAmmoObject = in_xmlAmmo
         If in_xmlAmmo Is Nothing Then
-            m_nAmmoObjectID = -1
+            m_nAmmoObjectID = EstabEditorConstants.kObjectID_Null
             lblAmmoName.Text = kNoAmmoPrompt
             lblAmmoName.ContextMenu = Nothing
             txtAmmoLoad.Enabled = False

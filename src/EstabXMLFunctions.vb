@@ -186,7 +186,7 @@ Public Module EstabXMLFunctions
         ' The root has no id attribute, so top-level objects report parent ID -2. Any other
         ' element needs a numeric id, or CInt throws InvalidCastException.
         If in_xmlObject.Name = "estab-data" Then
-            Return -2
+            Return EstabEditorConstants.kObjectID_Root
         Else
             Return CInt(in_xmlObject.GetAttribute("id"))
         End If

@@ -87,7 +87,7 @@ Public Class EstabObjectList
         Get
             ' Returns -1 when nothing is selected.
             If lbEstabs.SelectedIndex = -1 Then
-                Return -1
+                Return EstabEditorConstants.kObjectID_Null
             Else
                 Dim eli As EstabEquipmentItem = CType(lbEstabs.Items(lbEstabs.SelectedIndex), EstabEquipmentItem)
                 Return CInt(eli.ObjectID)
@@ -573,7 +573,7 @@ Public Class EstabObjectList
 
         ElseIf e.KeyCode = Keys.Insert Then
             ' Insert requests a new record of the type this list shows, with parent -2.
-            RaiseEvent NewObject(m_strObjectType, -2)
+            RaiseEvent NewObject(m_strObjectType, EstabEditorConstants.kObjectID_Root)
         End If
     End Sub
 
