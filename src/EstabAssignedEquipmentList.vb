@@ -107,7 +107,7 @@ Public Class EstabAssignedEquipmentList
             Dim nCurrentIndex As Integer
             Dim nNewIndex As Integer
 
-            nCurrentIndex = CInt(Me.lvEquipment.SelectedIndices(0))
+            nCurrentIndex = Me.lvEquipment.SelectedIndices(0)
             nNewIndex = -1
             If e.KeyCode = Keys.Down And nCurrentIndex < Me.lvEquipment.Items.Count - 1 Then
                 nNewIndex = nCurrentIndex + 1
@@ -231,7 +231,7 @@ Public Class EstabAssignedEquipmentList
     Private Sub lvEquipment_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvEquipment.SizeChanged
         'Do the following to autosize the name column, which is always the second column
         'This is what we want to show, since Name is the least restricted
-        Dim nNameWidth As Object = Me.lvEquipment.Width - Me.lvEquipment.Columns(0).Width - Me.lvEquipment.Columns(2).Width - 24
+        Dim nNameWidth As Integer = Me.lvEquipment.Width - Me.lvEquipment.Columns(0).Width - Me.lvEquipment.Columns(2).Width - 24
         Me.lvEquipment.Columns(1).Width = Math.Max(nNameWidth, 100)
     End Sub
 

@@ -111,11 +111,9 @@ Public Module EstabEditorFunctions
     End Function
 
     Public Function GetEstabMilitarySymbolIndex(ByVal in_strSymbolText) As Integer
-        Dim dictSymbols As New Collection()
-        dictSymbols.Add(0, "tank")
         ' The text must be numeric. Non-numeric text throws InvalidCastException, and values
         ' beyond Integer range overflow in CInt.
-        Return CInt(CLng(in_strSymbolText))
+        Return CInt(in_strSymbolText)
     End Function
 
     Public Enum EstabForceIconSymbolOption

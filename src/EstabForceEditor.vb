@@ -109,7 +109,7 @@ Public Class EstabForceEditor
         EstabEditorFunctions.SetComboBoxEnum(cbIconSymbolColor, xmlIconXML, "symbol-color")
         ' military-symbol is stored as an index into the designer's item list. Reordering or
         ' inserting items in that list changes which symbol every saved force shows.
-        cbIconMilitarySymbol.SelectedIndex = CLng(xmlIconXML.SelectSingleNode("military-symbol").InnerText)
+        cbIconMilitarySymbol.SelectedIndex = CInt(xmlIconXML.SelectSingleNode("military-symbol").InnerText)
         EstabEditorFunctions.SetComboBoxEnum(cbIconPictureSymbol, xmlIconXML, "picture-symbol")
         EstabEditorFunctions.SetComboBoxEnum(cbIconSizeIcon, xmlIconXML, "force-size-icon")
 

@@ -129,24 +129,24 @@ Public Module EstabSortFunctions
 
             REM Set default proportional widths
             For Each colInfo In m_Columns
-                If CInt(colInfo.FixedWidth) = 0 And CInt(colInfo.ProportionalWidth) = 0 Then
+                If colInfo.FixedWidth = 0 And colInfo.ProportionalWidth = 0 Then
                     ' A column with neither width set is given 100 permanently, and the value is
                     ' written back to the column info.
                     colInfo.ProportionalWidth = 100
                 End If
 
-                nListSpace = nListSpace - CInt(colInfo.FixedWidth)
-                nTotalProportionalWidth = nTotalProportionalWidth + CInt(colInfo.ProportionalWidth)
+                nListSpace = nListSpace - colInfo.FixedWidth
+                nTotalProportionalWidth = nTotalProportionalWidth + colInfo.ProportionalWidth
             Next colInfo
 
             nColumnIndex = 0
             For Each colInfo In m_Columns
                 REM Compute column width
-                nNewWidth = CInt(colInfo.FixedWidth)
+                nNewWidth = colInfo.FixedWidth
                 ' When every column is fixed, this branch is never taken, so the zero total is
                 ' never divided by.
-                If CInt(colInfo.ProportionalWidth) <> 0 Then
-                    nNewWidth = CInt(nNewWidth + CDbl(CInt(colInfo.ProportionalWidth) * nListSpace) / nTotalProportionalWidth)
+                If colInfo.ProportionalWidth <> 0 Then
+                    nNewWidth = CInt(nNewWidth + colInfo.ProportionalWidth * nListSpace / nTotalProportionalWidth)
                 End If
 
                 REM Safety check to make sure width isn't negative

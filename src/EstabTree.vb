@@ -124,7 +124,7 @@ Public Class EstabTree
         ' this: added items with no parent id attach here, and the root is never dragged.
         Dim nObjectID As Integer = EstabEditorConstants.kObjectID_Root
         If (in_xmlEstab.HasAttribute("id")) Then
-            nObjectID = CType(in_xmlEstab.GetAttribute("id"), Long)
+            nObjectID = CType(in_xmlEstab.GetAttribute("id"), Integer)
         End If
 
         Dim nodTreeNode As New TreeNode()
@@ -580,7 +580,7 @@ Public Class EstabTree
         colSortNodes.Sort(New EstabForceCompare())
 
         Dim colNodeOrder As ArrayList = New ArrayList()
-        Dim rlsReferenceNode As SortForceNode = New SortForceNode()
+        Dim rlsReferenceNode As SortForceNode
         For Each rlsReferenceNode In colSortNodes
             colNodeOrder.Add(rlsReferenceNode.Node)
         Next

@@ -228,7 +228,7 @@ Partial Public Class EstabServiceEditor
 
         Me.lbRanks.Items.Add(NewRank)
         ' Selecting the new rank loads it into the text boxes and moves focus to the full name.
-        Me.lbRanks.SelectedItem = CType(NewRank, Object)
+        Me.lbRanks.SelectedItem = NewRank
     End Sub
 
 #End Region
