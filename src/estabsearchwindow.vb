@@ -7,7 +7,7 @@ Partial Public Class EstabSearchWindow
 
     Private m_lviDummyItem As ListViewItem
 
-    Private m_objListViewManager As New EstabSortFunctions.EstabListViewManager(lvSearchResults)
+    Private m_objListViewManager As EstabSortFunctions.EstabListViewManager
 
     Public Sub New(ByVal in_Search As EstabSearchTypes.IEstabSearchProvider)
         MyBase.New()
@@ -23,8 +23,7 @@ Partial Public Class EstabSearchWindow
 
         m_Search = in_Search
 
-        ' Field initializers run before InitializeComponent, while lvSearchResults is still
-        ' Nothing, so the manager is built again here around the real list view.
+        ' The manager is built here, once InitializeComponent has created lvSearchResults.
         m_objListViewManager = New EstabSortFunctions.EstabListViewManager(lvSearchResults)
     End Sub
 
