@@ -379,12 +379,12 @@ Public Class EstabDocument
             EstabXMLFunctions.UpdateXMLElement(xmlForceIcon, xmlForceDefaultIconColors)
         End If
 
-        Dim lngNewID As Integer = DetermineNextObjectID()
-        xmlNewObject.SetAttribute("id", lngNewID)
+        Dim nNewID As Integer = DetermineNextObjectID()
+        xmlNewObject.SetAttribute("id", nNewID)
 
         Dim xmlName As XmlElement = CType(xmlNewObject.SelectSingleNode("name"), XmlElement)
         ' The name carries the new ID, for example "New force #12".
-        xmlName.InnerText = "New " + in_strObjectType + " #" + CStr(lngNewID)
+        xmlName.InnerText = "New " + in_strObjectType + " #" + CStr(nNewID)
 
         ' The new object goes last under its parent and is indexed before listeners are told about
         ' it.
@@ -612,18 +612,18 @@ FinishedWithPerformances:
         m_colEstabIndex = New Hashtable()
         m_lngNextID = 1
 
-        Dim lngObjectID As Integer
+        Dim nObjectID As Integer
         For Each xmlNextObject As XmlElement In GetAllObjects()
-            lngObjectID = CInt(xmlNextObject.GetAttribute("id"))
+            nObjectID = CInt(xmlNextObject.GetAttribute("id"))
 
             ' Hashtable.Add throws if two loaded objects share an id, so such a file fails to
             ' open.
-            m_colEstabIndex.Add(lngObjectID, xmlNextObject)
+            m_colEstabIndex.Add(nObjectID, xmlNextObject)
 
             ' The next ID is one above the highest loaded. For example ids 3, 9 and 5 give 10, and
             ' a document with no objects starts at 1.
-            If lngObjectID >= m_lngNextID Then
-                m_lngNextID = lngObjectID + 1
+            If nObjectID >= m_lngNextID Then
+                m_lngNextID = nObjectID + 1
             End If
         Next
     End Sub
