@@ -671,13 +671,8 @@ FinishedWithPerformances:
     End Sub
 
     Public Sub Create()
-        Dim strTemplateResource As String = "EstabEditor.Template_EstabDocument.xml"
-        Dim theStream As Stream = Me.GetType().Assembly.GetManifestResourceStream(strTemplateResource)
-
         m_strFilename = Nothing
-        m_xmlEstabXML = New XmlDocument()
-        m_xmlEstabXML.Load(theStream)
-        theStream.Close()
+        m_xmlEstabXML = GetObjectTemplate("EstabDocument")
 
         m_colObjectWindows = New Hashtable()
         m_colSearchProviders = New ArrayList()
