@@ -63,11 +63,8 @@ Partial Public Class EstabSearchWindow
     End Sub
 
     Private Sub UpdateDummySearchItem()
-        ' A count above one means the placeholder plus at least one real result.
-        If lvSearchResults.Items.Count > 1 And Not m_lviDummyItem Is Nothing Then
-            m_lviDummyItem.Selected = False
-            lvSearchResults.Items.Remove(m_lviDummyItem)
-        ElseIf lvSearchResults.Items.Count = 0 Then
+        ' AddSearchResult takes the placeholder out, so only an empty list needs it back.
+        If lvSearchResults.Items.Count = 0 Then
             Dim colh As ColumnHeader
             m_lviDummyItem = New ListViewItem("")
             Dim iWidestIndex As Integer
@@ -159,9 +156,13 @@ Partial Public Class EstabSearchWindow
                 in_NewItem.lviListItem.SubItems.Add(Values.Item(i))
             End If
         Next
+        ' The placeholder goes before the new row comes in: once a column has been clicked, the
+        ' add sorts the list at once, and the placeholder's cells are empty.
+        If Not m_lviDummyItem Is Nothing Then
+            m_lviDummyItem.Selected = False
+            lvSearchResults.Items.Remove(m_lviDummyItem)
+        End If
         lvSearchResults.Items.Add(in_NewItem.lviListItem)
-
-        UpdateDummySearchItem()
     End Sub
 
     Public Sub ClearSearchResults() Implements EstabSearchTypes.IEstabSearchHost.ClearSearchResults

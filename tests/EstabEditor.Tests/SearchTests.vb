@@ -83,4 +83,38 @@ Public Class SearchTests
         CloseMainWindow(frm)
     End Sub
 
+    ' Once Qty has been clicked the list sorts at every add, so the placeholder, whose cells are
+    ' empty, must be out of the list before the first real row goes in.
+    <Fact>
+    Public Sub UserAddedToAnEmptySearchSortedByQtyReplacesThePlaceholder()
+        ResetPreferences(True)
+        Dim frm As frmMain = OpenMainWindowWithTestFile()
+        Dim doc As EstabDocument = MainWindowDocument(frm)
+        Dim xmlWeapon As XmlElement = doc.CreateNewObject("weapon", -2)
+        Dim strWeaponID As String = xmlWeapon.GetAttribute("id")
+
+        frm.OpenSearchWindow(New EstabSearch.EstabsUsingEquipment(doc, CInt(strWeaponID)))
+        Dim lvResults As ListView = FindControl(Of ListView)(frm.MdiChildren(0), "lvSearchResults")
+        Dim Rows = Function() lvResults.Items.Cast(Of ListViewItem).Select(Function(lvi) lvi.SubItems(1).Text & "|" & lvi.SubItems(2).Text).ToArray()
+        Assert.Equal(New String() {"<no results>|"}, Rows())
+        GetType(ListView).GetMethod("OnColumnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lvResults, New Object() {New ColumnClickEventArgs(2)})
+
+        Dim xmlUnarmed As XmlElement = CType(doc.FindObjectByObjectID(6).CloneNode(True), XmlElement)
+        Dim xmlForce As XmlElement = CType(xmlUnarmed.CloneNode(True), XmlElement)
+        Dim xmlEquipment As XmlElement = xmlForce.OwnerDocument.CreateElement("equipment")
+        xmlEquipment.SetAttribute("equipment-object-id", strWeaponID)
+        xmlEquipment.SetAttribute("qty", "7")
+        xmlForce.SelectSingleNode("equipment-list").AppendChild(xmlEquipment)
+        doc.UpdateEstabObject(xmlForce)
+        Assert.Equal(New String() {"anti-tank Platoon|7"}, Rows())
+
+        ' The last user gone brings the placeholder back, and a user added again replaces it.
+        doc.UpdateEstabObject(xmlUnarmed)
+        Assert.Equal(New String() {"<no results>|"}, Rows())
+        doc.UpdateEstabObject(xmlForce)
+        Assert.Equal(New String() {"anti-tank Platoon|7"}, Rows())
+
+        CloseMainWindow(frm)
+    End Sub
+
 End Class
